@@ -1,0 +1,3 @@
+Public Class frmDispCase
+    Inherits Form
+End Class

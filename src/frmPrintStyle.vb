@@ -1,0 +1,4 @@
+Public Class frmPrintStyle
+    Inherits Form
+    Public job As Integer
+End Class

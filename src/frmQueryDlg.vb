@@ -1,0 +1,4 @@
+Public Class frmQueryDlg
+    Inherits Form
+    Friend chkNoQuery As New CheckBox
+End Class
