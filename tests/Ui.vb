@@ -42,6 +42,15 @@ Module Ui
         steps.Enqueue(Sub(f) f.DialogResult = r)
     End Sub
 
+    ''' <summary>Queues the choice of a file in the program's open or save dialog.</summary>
+    Public Sub ExpectFile(dlg As FileDialog, path As String)
+        steps.Enqueue(Sub(f)
+                          Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+                          DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = path
+                          DirectCast(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dlg), Button).PerformClick()
+                      End Sub)
+    End Sub
+
     ''' <summary>Runs an action of the program and lets every queued step happen.</summary>
     Public Sub Act(a As Action)
         a()
