@@ -13,13 +13,18 @@ Module Ui
     Public ReadOnly Unexpected As New List(Of String)
     Private WithEvents tick As Timer
 
-    ''' <summary>Builds the main window as the program does and answers the opening dialog with "new".</summary>
-    Public Function Start() As MainForm
+    ''' <summary>Builds the main window as the program does and answers the opening dialog with "new",
+    ''' or with the given step; "more" queues the steps that follow it.</summary>
+    Public Function Start(Optional opening As Action(Of frmOpening) = Nothing, Optional more As Action(Of MainForm) = Nothing) As MainForm
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
         steps.Clear() : handled.Clear() : Messages.Clear() : Unexpected.Clear()
         tick = New Timer With {.Interval = 20}
         tick.Start()
-        Expect(Of frmOpening)(Sub(d) Click(d.lnkNew))
+        Expect(If(opening, Sub(d) Click(d.lnkNew)))
         Dim m As New MainForm()
+        If more IsNot Nothing Then more(m)
         m.Show()
         Pump()
         Return m
@@ -75,6 +80,7 @@ Module Ui
     End Function
 
     Private Sub OnTick(sender As Object, e As EventArgs) Handles tick.Tick
+        handled.RemoveWhere(Function(x) Not x.Visible)
         For Each f As Form In Application.OpenForms
             If f.Modal AndAlso f.Visible AndAlso Not handled.Contains(f) Then
                 handled.Add(f)
