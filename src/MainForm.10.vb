@@ -268,9 +268,12 @@ Partial Public Class MainForm
                     Memb(i).dati1(1) = N1
                 End If
             End If
+            Memb(i).dati2(1) = GetNodeIndex(Memb(i).dati1(0))
+            Memb(i).dati2(2) = GetNodeIndex(Memb(i).dati1(1))
         Next i
         ' The data is marked changed even when no member was swapped.
         DataChanged += 1
+        InitMembList()
         If ViewMode = 1 And chkMembCode.Checked Then picCanvas.Refresh()
     End Sub
 

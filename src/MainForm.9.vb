@@ -88,6 +88,7 @@ Partial Public Class MainForm
 			' node, so it is removed with it. Any other member that uses the node blocks the undo.
 			If Memb(nMemb).dati1(1) = NodeNum And Memb(nMemb).dati1(0) = NodeNum - 1 Then
 				nMemb = nMemb - 1
+				InitMembList()
 			Else
 				For i = 0 To nMemb
 					If Memb(i).dati1(0) = NodeNum Or Memb(i).dati1(1) = NodeNum Then
@@ -237,6 +238,7 @@ Partial Public Class MainForm
 				' The rollback relies on the new node and the new member being the last entries in
 				' their arrays.
 				nNode = nNode - 1
+				NodeNum -= 1
 				nMemb = nMemb - 1
 				Memb(iSel).dati1(0) = ni
 				Memb(iSel).dati1(1) = nj
@@ -264,6 +266,8 @@ Partial Public Class MainForm
 				ntmp = Memb(i).dati1(0)
 				Memb(i).dati1(0) = Memb(i).dati1(1)
 				Memb(i).dati1(1) = ntmp
+				Memb(i).dati2(1) = GetNodeIndex(Memb(i).dati1(0))
+				Memb(i).dati2(2) = GetNodeIndex(Memb(i).dati1(1))
 			End If
 		Next
 		InitMembList()
