@@ -323,7 +323,7 @@ Partial Public Class MainForm
                         End If
                     End If
                     For i = 0 To 1
-                        If Math.Abs(Memb(n).datf1(5 + i) - .datf1(i)) > 0.1 Then
+                        If Memb(n).dati2(0) = 1 And Math.Abs(Memb(n).datf1(5 + i) - .datf1(i)) > 0.1 Then
                             .datf1(i) = 0.0#
                         End If
                     Next i
