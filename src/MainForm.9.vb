@@ -792,6 +792,7 @@ Partial Public Class MainForm
 			Next
 			nMatList = sel
 			InitMatList()
+			DataChanged += 1
 		End If
 
 	End Sub
