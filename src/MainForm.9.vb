@@ -796,6 +796,7 @@ Partial Public Class MainForm
 			Next
 			nMatList = sel
 			InitMatList()
+			DataChanged += 1
 		End If
 
 	End Sub
