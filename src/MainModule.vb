@@ -459,6 +459,7 @@ Module MainModule
 					Dim p3 As Double = LoadList(nIndex).datf1(j, 2)
 					Dim p4 As Double = LoadList(nIndex).datf1(j, 3)
 					Dim p5 As Double = LoadList(nIndex).datf1(j, 4)
+					Dim c1() As Double = c0.Clone()
 
 					Select Case LoadList(nIndex).dati1(j, 0)
 						Case 1
@@ -532,11 +533,11 @@ Module MainModule
 						Case Else
 					End Select
 
-					' A second flag of 1 on a shape doubles every result it has added so far,
-					' including earlier shapes in this member.
+					' A second flag of 1 (both sides) doubles what this shape added, kept apart
+					' from the earlier shapes in c1.
 					If LoadList(nIndex).dati1(j, 1) = 1 Then
 						For i = 1 To 5
-							c0(i) = c0(i) * 2
+							c0(i) = c0(i) * 2 - c1(i)
 						Next i
 					End If
 				End If
