@@ -103,7 +103,7 @@ Partial Public Class MainForm
 
             ' dati1(5 + case) holds a load code per case, so the case combo index picks the slot.
             tmpDir = cboCase1.SelectedIndex
-            If radLoadItem2.Checked And Memb(n).dati1(5 + tmpDir) > 0 Then        '部材荷重
+            If radLoadItem2.Checked And GetLoadIndex(Memb(n).dati1(5 + tmpDir)) > -1 Then        '部材荷重
                 d = GetLoadIndex(Memb(n).dati1(5 + tmpDir))
                 LoadArrow(g, xc, yc, x2, y2, LoadList(d).dir)
                 DrawMembStr(g, x1, y1, x2, y2, "", "", LoadList(d).name)

@@ -354,7 +354,7 @@ Partial Class MainForm
         '
         'mnuNode
         '
-        Me.mnuNode.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuMakeNode, Me.mnuCleanNode})
+        Me.mnuNode.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuCleanNode})
         Me.mnuNode.Name = "mnuNode"
         Me.mnuNode.Size = New System.Drawing.Size(220, 22)
         Me.mnuNode.Text = "節点(&N)"
@@ -1618,7 +1618,7 @@ Partial Class MainForm
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEdit, Me.mnuSelReset, Me.ToolStripMenuItem3, Me.mnuCalc1})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuMakeNode, Me.mnuEdit, Me.mnuSelReset, Me.ToolStripMenuItem3, Me.mnuCalc1})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(161, 76)
         '

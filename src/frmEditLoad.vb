@@ -136,15 +136,6 @@ Public Class frmEditLoad
     End Sub
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
-        ' A list that a member still uses would leave the member with a number that no list has.
-        For i = 0 To nMemb
-            For k = 0 To 2
-                If Memb(i).dati1(5 + k) = _num(CurData) Then
-                    ShowError("部材に使用されている部材荷重リストは削除できません")
-                    Exit Sub
-                End If
-            Next
-        Next
         For i = CurData To nMaxList - 1
             _num(i) = _num(i + 1) : _name(i) = _name(i + 1) : _dir(i) = _dir(i + 1)
             _wload(i) = _wload(i + 1) : _pload(i) = _pload(i + 1) : _nload(i) = _nload(i + 1)

@@ -109,9 +109,9 @@ Partial Class frmEditNode
         Label3.ForeColor = Color.Gray
         Label3.Location = New Point(328, 44)
         Label3.Name = "Label3"
-        Label3.Size = New Size(28, 12)
+        Label3.Size = New Size(62, 12)
         Label3.TabIndex = 5
-        Label3.Text = "N/mm"
+        Label3.Text = "×10⁷ N/mm"
         ' 
         ' Label4
         ' 
@@ -359,7 +359,7 @@ Partial Class frmEditNode
         ' btnOk
         ' 
         btnOk.FlatStyle = FlatStyle.System
-        btnOk.Location = New Point(224, 296)
+        btnOk.Location = New Point(240, 296)
         btnOk.Name = "btnOk"
         btnOk.Size = New Size(68, 24)
         btnOk.TabIndex = 30
@@ -370,7 +370,7 @@ Partial Class frmEditNode
         ' 
         btnCancel.DialogResult = DialogResult.Cancel
         btnCancel.FlatStyle = FlatStyle.System
-        btnCancel.Location = New Point(300, 296)
+        btnCancel.Location = New Point(316, 296)
         btnCancel.Name = "btnCancel"
         btnCancel.Size = New Size(68, 24)
         btnCancel.TabIndex = 31
@@ -383,7 +383,7 @@ Partial Class frmEditNode
         AutoScaleDimensions = New SizeF(6F, 12F)
         AutoScaleMode = AutoScaleMode.Font
         CancelButton = btnCancel
-        ClientSize = New Size(380, 332)
+        ClientSize = New Size(396, 332)
         Controls.Add(lblCount)
         Controls.Add(Label1)
         Controls.Add(cboSupport)

@@ -2,9 +2,10 @@ Public Class frmEditNode
 
     ''' <summary>
     ''' dati(0) is the support: 0 free, 1 pin, 2 roller, 3 fixed, 4 vertical spring with its value
-    ''' in bane (N/mm), -1 when the selected nodes differ. datf2(case, k) holds the nodal loads in
-    ''' X, Y (kN) and moment (kN･m); dati(1..3) flag forced displacements in X, Y and rotation, and
-    ''' datf3(0..1) hold those in X and Y (mm). Each Changed member is 1 when its group was edited.
+    ''' in bane (×10⁷ N/mm, as PrintNodePos prints it), -1 when the selected nodes differ.
+    ''' datf2(case, k) holds the nodal loads in X, Y (kN) and moment (kN･m); dati(1..3) flag forced
+    ''' displacements in X, Y and rotation, and datf3(0..1) hold those in X and Y (mm).
+    ''' Each Changed member is 1 when its group was edited.
     ''' </summary>
     Public nSelect As Integer
     Public dati(3) As Integer

@@ -71,15 +71,12 @@ Public Class EditLoadTests
                                        Ui.Click(d.btnSet)
                                        d.txtName.Text = "L1b"
                                        Ui.Click(d.btnSet)
-                                       d.cboListNum.SelectedIndex = 2
-                                       Ui.Click(d.btnDelete)
                                        Ui.Click(d.btnOk)
                                    End Sub)
         Ui.Answer(DialogResult.OK)
         Ui.Answer(DialogResult.OK)
-        Ui.Answer(DialogResult.OK)
         Ui.Act(Sub() Ui.Click(m.lnkEditLoadList))
-        Assert.Equal({"入力値に誤りがあります", "名称を入力してください", "部材に使用されている部材荷重リストは削除できません"}, Ui.Messages)
+        Assert.Equal({"入力値に誤りがあります", "名称を入力してください"}, Ui.Messages)
         Assert.Equal("L1b", LoadList(0).name)
         Assert.Equal(5, LoadList(0).dati1(0, 0))
         Assert.Equal(1, LoadList(0).dati1(0, 1))
@@ -87,11 +84,17 @@ Public Class EditLoadTests
         Ui.Expect(Of frmEditLoad)(Sub(d)
                                        d.cboListNum.SelectedIndex = 1
                                        Ui.Click(d.btnDelete)
+                                       Assert.Equal("W", d.cboListNum.Items(1))
+                                       d.cboListNum.SelectedIndex = 1
+                                       Ui.Click(d.btnDelete)
                                        Ui.Click(d.btnOk)
                                    End Sub)
         Ui.Act(Sub() Ui.Click(m.mnuEditLoadList))
-        Assert.Equal(0, nLoadList)
-        Assert.Equal("W", LoadList(0).name)
+        Assert.Equal(-1, nLoadList)
+        ' The member keeps the number of the deleted list; the data tab still draws.
+        m.TabControl1.SelectedIndex = 2
+        m.radLoadItem2.Checked = True
+        Ui.Pump()
         Assert.Empty(Ui.Unexpected)
         m.Dispose()
     End Sub
