@@ -150,4 +150,20 @@ Public Class FileTests
         Assert.Empty(Ui.Unexpected)
         m.Dispose()
     End Sub
+    <Fact>
+    Public Sub TutorialDataOpensFromTheProgramsFolder()
+        Dim m = Ui.Start()
+        Ui.Answer(DialogResult.OK)
+        Ui.Act(Sub() Ui.Click(m.mnuTutrialData))
+        Assert.Equal({"データファイルが見つかりません"}, Ui.Messages)
+        ' Under the test host the executable is the host's; point the program at its own folder.
+        GetType(MainForm).GetField("strApp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            SetValue(m, Environment.CurrentDirectory & "\")
+        Ui.Act(Sub() Ui.Click(m.mnuTutrialData))
+        Assert.Equal({3, 2, 0, 0}, {nNode, nMemb, nMatList, nLoadList})
+        Assert.Equal("無題 - かんたん平面骨組", m.Text)
+        Ui.Act(Sub() Ui.Click(m.mnuCalc))
+        Assert.Equal(" 処理は正常終了しました", m.lvMessage.Items(1).Text)
+        Assert.Empty(Ui.Unexpected)
+    End Sub
 End Class
