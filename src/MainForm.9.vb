@@ -624,8 +624,14 @@ Partial Public Class MainForm
 		End If
 		Dim dlg As New frmPreview()
 		dlg.PrintPreviewControl1.Document = PrintDocument1
+		' Mono's PrintPreviewControl leaves its preview controller on the document, and previews
+		' through the document's own controller when that one shows a status dialog, so the
+		' preview starts from a plain controller and the printer's is put back afterwards.
+		Dim pc As PrintController = PrintDocument1.PrintController
+		PrintDocument1.PrintController = New StandardPrintController()
 		Dim res As Integer = 0
 		If dlg.ShowDialog = DialogResult.OK Then res = 1
+		PrintDocument1.PrintController = pc
 		dlg.Dispose()
 		If res > 0 Then
 			mnuPrint_Click(sender, e)
@@ -687,8 +693,15 @@ Partial Public Class MainForm
 		' Zero means the last page was already produced, so any further calls draw nothing.
 		If pr_page_count = 0 Then Return
 		If pr_page_count = 1 Then
+			max_page = 0
 			PrintInit(e.Graphics, e.PageBounds.Width, e.PageBounds.Height, 0)
 			SetPrnNodePos(Outline)
+		End If
+		' Mono's printer Graphics (libgdiplus) places and sizes text in points whatever the page
+		' unit, while lines follow the unit; in points both agree, scaled to the layout's 1/100 inch.
+		If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not PrintDocument1.PrintController.IsPreview Then
+			e.Graphics.PageUnit = GraphicsUnit.Point
+			e.Graphics.Transform = New Drawing2D.Matrix(0.72, 0, 0, 0.72, 0, 0)
 		End If
 		' PrintControl returns 1 when the last page is done.
 		If PrintControl(e.Graphics) = 1 Then

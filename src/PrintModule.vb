@@ -1090,18 +1090,18 @@ Module PrintModule
     End Sub
     ''' <summary>
     ''' Draws s rotated by r radians, with its origin moved chrx \ 2 + h square to the member from
-    ''' (x1, y1) so the text sits beside the line. ResetTransform returns g to the identity, so any
-    ''' transform set on g before this call is lost.
+    ''' (x1, y1) so the text sits beside the line. The transform g had before is put back.
     ''' </summary>
     Private Sub PrintRotateStr(ByVal g As System.Drawing.Graphics, ByVal f As Font, ByVal h As Integer, ByVal r As Double, ByVal x1 As Integer, ByVal y1 As Integer, ByVal s As String)
         Dim x2 As Integer = chrx \ 2
         Dim xa As Integer, ya As Integer
         xa = x1 + (x2 + h) * System.Math.Sin(r)
         ya = y1 - (x2 + h) * System.Math.Cos(r)
+        Dim t As Drawing2D.Matrix = g.Transform
         g.TranslateTransform(xa, ya)
         g.RotateTransform(180 * r / Math.PI)
         g.DrawString(s, f, Brushes.Black, 0, 0)
-        g.ResetTransform()
+        g.Transform = t
     End Sub
     '--------------------------------------------------------------------------------------------------------
     ' 印刷指定のキャプションを印刷
