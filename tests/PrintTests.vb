@@ -43,12 +43,12 @@ Public Class PrintTests
         Return If(IO.Directory.Exists(PdfDir), IO.Directory.GetFiles(PdfDir, "*.pdf"), New String() {})
     End Function
 
-    ''' <summary>The PDF that cups-pdf writes for the job, a moment after the program hands it over.</summary>
+    ''' <summary>The PDF that cups-pdf writes for the job a moment after the program hands it over (then removed).</summary>
     Private Function Printed(before As String()) As String
         For i = 1 To 150
             For Each f In PdfFiles().Except(before)
                 Dim s = IO.File.ReadAllText(f, Text.Encoding.ASCII)
-                If s.Contains("%%EOF") Then Return s
+                If s.Contains("%%EOF") Then IO.File.Delete(f) : Return s
             Next
             Threading.Thread.Sleep(100)
         Next
