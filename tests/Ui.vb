@@ -91,7 +91,14 @@ Module Ui
                     f.BeginInvoke(Sub() f.DialogResult = DialogResult.Cancel)
                 Else
                     Dim s = steps.Dequeue()
-                    f.BeginInvoke(Sub() s(f))
+                    f.BeginInvoke(Sub()
+                                      Try
+                                          s(f)
+                                      Catch ex As Exception
+                                          Unexpected.Add(ex.Message)
+                                          f.DialogResult = DialogResult.Cancel
+                                      End Try
+                                  End Sub)
                 End If
                 Exit For
             End If
