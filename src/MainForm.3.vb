@@ -269,6 +269,7 @@ Partial Public Class MainForm
 
 
         LoadSet = 0
+        DispCase = -1 : WeightCase = 0
         CurName = "" '読み込まれたファイル名
         CurPath = "" 'ファイルパス
 
