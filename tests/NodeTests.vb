@@ -35,6 +35,11 @@ Public Class NodeTests
         Assert.Equal({300.0, 200.0}, {Node(2).datf1(0), Node(2).datf1(1)})
         Assert.Equal({"1", "2", "3"}, ListItems(m.lstNode))
         Assert.Equal({"1 - 2", "2 - 3"}, ListItems(m.lstMemb))
+        ' The canvas's context menu makes a node from the typed X and Y as well.
+        Assert.Same(m.ContextMenuStrip1, m.mnuMakeNode.Owner)
+        m.txtPosX.Text = "0" : m.txtPosY.Text = "200"
+        Ui.Act(Sub() Ui.Click(m.mnuMakeNode))
+        Assert.Equal({"1 - 2", "2 - 3", "3 - 4"}, ListItems(m.lstMemb))
         m.Dispose()
     End Sub
 
