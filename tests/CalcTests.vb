@@ -5,20 +5,13 @@
 Public Class CalcTests
     Private Const EI As Double = 20500.0 * 10000.0
 
-    Friend Shared Function OpenModel(name As String) As MainForm
-        Dim m = Ui.Start()
-        Ui.ExpectFile(m.OpenFileDialog1, IO.Path.GetFullPath("data/" & name & ".fst.xml"))
-        Ui.Act(Sub() Ui.Click(m.mnuOpen))
-        Return m
-    End Function
-
     Private Shared Function Messages(m As MainForm) As String()
         Return m.lvMessage.Items.Cast(Of ListViewItem).Select(Function(x) x.ImageIndex & x.Text).ToArray()
     End Function
 
     <Fact>
     Public Sub CantileverTipLoad()
-        Dim m = OpenModel("cantilever")
+        Dim m = Ui.Open("data/cantilever.fst.xml")
         Ui.Act(Sub() Ui.Click(m.mnuCalc))
         Assert.Equal({"0 処理を開始します", "1 処理は正常終了しました"}, Messages(m))
         Assert.Equal(3, m.TabControl1.SelectedIndex)
@@ -32,7 +25,7 @@ Public Class CalcTests
 
     <Fact>
     Public Sub SimpleBeamMidspanLoad()
-        Dim m = OpenModel("simple")
+        Dim m = Ui.Open("data/simple.fst.xml")
         Ui.Act(Sub() Ui.Click(m.btnCalc))
         Assert.Equal(-20 * 6.0 / 4, Memb(0).resf(0, 2), 2)          ' P L / 4 under the load
         Assert.Equal(20 * 6.0 / 4, Memb(1).resf(0, 0), 2)
@@ -42,7 +35,7 @@ Public Class CalcTests
 
     <Fact>
     Public Sub PortalHorizontalLoadIsBalanced()
-        Dim m = OpenModel("portal")
+        Dim m = Ui.Open("data/portal.fst.xml")
         Ui.Act(Sub() Ui.Click(m.mnuCalc1))
         Assert.Equal(-10.0, Node(0).resf(0, 2) + Node(3).resf(0, 2), 2)
         Assert.Equal(0.0, Node(0).resf(0, 3) + Node(3).resf(0, 3), 2)
@@ -61,7 +54,7 @@ Public Class CalcTests
     <InlineData("section", "3 エラー ： 断面リストが指定されていません ( 部材 1 - 2 )")>
     <InlineData("free", "3 エラー ： 部材に関連づけられない節点があります ( 節点番号 3 )")>
     Public Sub FaultyModelIsRefused(fault As String, message As String)
-        Dim m = OpenModel("cantilever")
+        Dim m = Ui.Open("data/cantilever.fst.xml")
         Select Case fault
             Case "member" : nMemb = -1
             Case "support" : Node(0).dati1(1) = 2
@@ -71,8 +64,7 @@ Public Class CalcTests
             Case "spring" : Node(1).dati1(1) = 4
             Case "section" : Memb(0).dati1(4) = 0
             Case "free"
-                m.txtPosX.Text = "600" : m.txtPosY.Text = "0"
-                Ui.Act(Sub() Ui.Click(m.lnkMakeNode))
+                MakeNodes(m, 600, 0)
         End Select
         Ui.Act(Sub() Ui.Click(m.mnuCalc))
         Assert.Contains(message, Messages(m))

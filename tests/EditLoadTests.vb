@@ -5,10 +5,7 @@ Public Class EditLoadTests
     ''' the check wants one) that takes list 2 in case 1, and an unused list 1 "L1" (type 1, P = 5).
     ''' </summary>
     Private Function OpenBeam() As MainForm
-        Dim m = Ui.Start()
-        Ui.ExpectFile(m.OpenFileDialog1, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "editload.fst.xml"))
-        Ui.Act(Sub() Ui.Click(m.mnuOpen))
-        Return m
+        Return Ui.Open("data/editload.fst.xml")
     End Function
 
     ''' <summary>Makes list "W" (uniform 10 kN/m) through the dialog and keeps it.</summary>

@@ -3,8 +3,7 @@ Public Class EditMatTests
     <Fact>
     Public Sub SectionsAddedChangedDeletedReachMembersAndUnusedOnesAreRemoved()
         Dim m = Ui.Start()
-        m.txtPosX.Text = "300" : m.txtPosY.Text = "0"
-        Ui.Act(Sub() Ui.Click(m.lnkMakeNode))
+        MakeNodes(m, 300, 0)
         Ui.Expect(Of frmEditMat)(Sub(d)
                                      For Each s In {"A", "B", "C"}
                                          d.cboListNum.SelectedIndex = 0

@@ -6,9 +6,7 @@ Public Class EditMembTests
     ''' and list 1 in case 1, 2-3 section 2, 3-4 neither.
     ''' </summary>
     Private Function Open() As MainForm
-        Dim m = Ui.Start()
-        Ui.ExpectFile(m.OpenFileDialog1, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "editmemb.fst.xml"))
-        Ui.Act(Sub() Ui.Click(m.mnuOpen))
+        Dim m = Ui.Open("data/editmemb.fst.xml")
         Ui.Click(m.mnuEditMemb)
         Return m
     End Function

@@ -3,8 +3,7 @@ Public Class EditNodeTests
     ''' <summary>Starts with two nodes, the second typed in at X 300, both selected when sel is set.</summary>
     Private Function StartTwoNodes(Optional sel As Boolean = True) As MainForm
         Dim m = Ui.Start()
-        m.txtPosX.Text = "300" : m.txtPosY.Text = "0"
-        Ui.Act(Sub() Ui.Click(m.lnkMakeNode))
+        MakeNodes(m, 300, 0)
         If sel Then m.lstNode.SetSelected(0, True) : m.lstNode.SetSelected(1, True)
         Return m
     End Function

@@ -9,8 +9,7 @@ Public Class FileTests
 
     Private Shared Sub MakeBeam(m As MainForm)
         m.chkAutoMemb.Checked = True
-        m.txtPosX.Text = "300" : m.txtPosY.Text = "0"
-        Ui.Act(Sub() Ui.Click(m.lnkMakeNode))
+        MakeNodes(m, 300, 0)
     End Sub
 
     Private Shared Function J(ParamArray v() As Object) As String
@@ -92,8 +91,7 @@ Public Class FileTests
         Ui.ExpectFile(m.SaveFileDialog1, p)
         Ui.Act(Sub() Ui.Click(m.mnuName))
         Assert.Equal("beam - かんたん平面骨組", m.Text)
-        m.txtPosX.Text = "300" : m.txtPosY.Text = "200"
-        Ui.Act(Sub() Ui.Click(m.lnkMakeNode))
+        MakeNodes(m, 300, 200)
         Ui.Act(Sub() Ui.Click(m.btnSave))
         Assert.Contains("<PositionZ>200</PositionZ>", IO.File.ReadAllText(p))
         Assert.Empty(Ui.Unexpected)

@@ -1,13 +1,6 @@
 Public Class LoadCaseTests
-    Private Shared ReadOnly Fixture As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "loadcase.fst.xml")
-
-    ''' <summary>Starts the program and opens a file: two members, loads in cases 1 and 2, self-weight on member 1, node 3 with a forced Y displacement of 2.</summary>
-    Private Shared Function Open(Optional m As MainForm = Nothing, Optional path As String = Nothing) As MainForm
-        If m Is Nothing Then m = Ui.Start()
-        Ui.ExpectFile(m.OpenFileDialog1, If(path, Fixture))
-        Ui.Act(Sub() Ui.Click(m.mnuOpen))
-        Return m
-    End Function
+    ''' <summary>Two members, loads in cases 1 and 2, self-weight on member 1, node 3 with a forced Y displacement of 2.</summary>
+    Private Shared ReadOnly Fixture As String = "data/loadcase.fst.xml"
 
     Private Shared Sub Calc(m As MainForm)
         Ui.Act(Sub() Ui.Click(m.mnuCalc))
@@ -16,7 +9,7 @@ Public Class LoadCaseTests
 
     <Fact>
     Public Sub LoadSetRenamesCasesSavesThemAndSumsCase3()
-        Dim m = Open()
+        Dim m = Ui.Open(Fixture)
         Dim shown As String = Nothing
         Ui.Expect(Of frmLoadCase)(Sub(d)
                                       shown = d.txtName1.Text
@@ -35,7 +28,7 @@ Public Class LoadCaseTests
         Ui.ExpectFile(m.SaveFileDialog1, saved)
         Ui.Act(Sub() Ui.Click(m.mnuName))
         m.Dispose()
-        m = Open(path:=saved)
+        m = Ui.Open(saved)
         IO.File.Delete(saved)
         Assert.Equal("地震", m.cboCase1.Items(1))
         Calc(m)
@@ -52,7 +45,7 @@ Public Class LoadCaseTests
 
     <Fact>
     Public Sub DispCaseRunsThatCaseFromForcedDisplacements()
-        Dim m = Open()
+        Dim m = Ui.Open(Fixture)
         Dim shown = ""
         Ui.Expect(Of frmDispCase)(Sub(d)
                                       shown = d.radNone.Checked & d.radCase2.Text
@@ -72,7 +65,7 @@ Public Class LoadCaseTests
 
     <Fact>
     Public Sub WeightCaseTakesSelfWeightIntoThatCase()
-        Dim m = Open()
+        Dim m = Ui.Open(Fixture)
         Ui.Expect(Of frmWeightCase)(Sub(d)
                                         d.radCase2.Checked = True
                                         Ui.Click(d.btnOk)
@@ -87,7 +80,7 @@ Public Class LoadCaseTests
 
     <Fact>
     Public Sub DeleteLoadClearsThatCase()
-        Dim m = Open()
+        Dim m = Ui.Open(Fixture)
         Ui.Expect(Of frmDeleteLoad)(Sub(d)
                                         d.chkLoad1.Checked = True
                                         Ui.Click(d.btnOk)
@@ -102,7 +95,7 @@ Public Class LoadCaseTests
 
     <Fact>
     Public Sub CancelChangesNothing()
-        Dim m = Open()
+        Dim m = Ui.Open(Fixture)
         Dim shown = False
         Ui.Expect(Of frmLoadCase)(Sub(d)
                                       d.txtName1.Text = "固定"
@@ -135,7 +128,7 @@ Public Class LoadCaseTests
 
     <Fact>
     Public Sub NewDataDropsThePreviousDispAndWeightCase()
-        Dim m = Open()
+        Dim m = Ui.Open(Fixture)
         Ui.Expect(Of frmDispCase)(Sub(d)
                                       d.radCase1.Checked = True
                                       Ui.Click(d.btnOk)

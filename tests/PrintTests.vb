@@ -10,9 +10,7 @@ Public Class PrintTests
     Private ReadOnly PdfDir As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
 
     Private Function Open(calc As Boolean) As MainForm
-        Dim m = Ui.Start()
-        Ui.ExpectFile(m.OpenFileDialog1, IO.Path.Combine(AppContext.BaseDirectory, "data", "print.fst.xml"))
-        Ui.Act(Sub() Ui.Click(m.mnuOpen))
+        Dim m = Ui.Open("data/print.fst.xml")
         If calc Then Ui.Act(Sub() Ui.Click(m.mnuCalc))
         Return m
     End Function

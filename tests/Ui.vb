@@ -30,6 +30,14 @@ Module Ui
         Return m
     End Function
 
+    ''' <summary>Starts the program and opens a data file with File > Open.</summary>
+    Public Function Open(path As String) As MainForm
+        Dim m = Start()
+        ExpectFile(m.OpenFileDialog1, IO.Path.GetFullPath(path))
+        Act(Sub() Click(m.mnuOpen))
+        Return m
+    End Function
+
     ''' <summary>Queues a step for the next window, which must be a T.</summary>
     Public Sub Expect(Of T As Form)(act As Action(Of T))
         steps.Enqueue(Sub(f)

@@ -2,7 +2,7 @@ Public Class ViewTests
 
     <Fact>
     Public Sub ViewItemsLegendsZoomLimitsAndSelection()
-        Dim m = CalcTests.OpenModel("cantilever")
+        Dim m = Ui.Open("data/cantilever.fst.xml")
         Assert.Equal(" 節点座標 (cm) 上 : X , 下 : Y ", m.StatusLabel1.Text)
         m.chkNodePos.Checked = False
         Assert.Equal("   ", m.StatusLabel1.Text)
