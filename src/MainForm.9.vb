@@ -473,9 +473,10 @@ Partial Public Class MainForm
 				Next
 				If i <> DispCase And LoadFlag(i, 2) > 0 Then nadd = nadd + 1
 			Next
-			' The first run loads only the chosen case: columns 0 and 2 take LoadFlag(DispCase, 0)
-			' and column 1 is zero.
-			fac(DispCase, 0) = LoadFlag(DispCase, 0)
+			' The first run takes only the chosen case, with no loads, as CheckData warns: column 2
+			' takes LoadFlag(DispCase, 0), the count of forced displacements, and columns 0 and 1
+			' are zero.
+			fac(DispCase, 0) = 0
 			fac(DispCase, 1) = 0
 			fac(DispCase, 2) = LoadFlag(DispCase, 0)
 			If DoCalc(nNode, nMemb, fac, 2, NodeIndex, MaxNodeNum, nSupBane, LoadFlag(DispCase, 0)) > 0 Then

@@ -224,9 +224,8 @@ Module MainModule
 		Dim cmq2() As Double = New Double(6) {}
 		Dim nLoad As Integer
 		For nLoad = 0 To MaxLoad
-			' With nDisp nonzero every case from 0 to MaxLoad is written, even those not counted
-			' in the header; without forced displacements only flagged cases are written.
-			If nDisp <> 0 Or LoadFlag(nLoad, 2) <> 0 Then
+			' Only the cases counted in the header are written, so the solver reads each of them.
+			If LoadFlag(nLoad, 2) <> 0 Then
 				sbuf = CStr(LoadFlag(nLoad, 0)) + " " + CStr(LoadFlag(nLoad, 1))
 				w.WriteLine(sbuf)
 				If LoadFlag(nLoad, 0) > 0 Then
@@ -238,7 +237,7 @@ Module MainModule
 							w.WriteLine(sbuf)
 						End If
 						If System.Math.Abs(Node(i).datf2(nLoad, 1)) > 0.01 And _
-							freeNode(i, 1) > 0 Then
+							freeNode(i, 1) > 0 And Node(i).dati1(1) = 0 Then
 							sbuf = CStr(freeNode(i, 1))
 							sbuf = sbuf + " " + FloatToStr(Node(i).datf2(nLoad, 1), 2)
 							w.WriteLine(sbuf)
@@ -571,9 +570,9 @@ Module MainModule
 					r(0) = r(0) - sn * wl * x1 * x2 * x2 / (al * al)
 					r(1) = r(1) + sn * wl * x1 * x1 * x2 / (al * al)
 					If x1 > x2 Then
-						r(2) = r(2) - 0.5 * sn * wl * x2
+						r(2) = r(2) + 0.5 * sn * wl * x2
 					Else
-						r(2) = r(2) - 0.5 * sn * wl * x1
+						r(2) = r(2) + 0.5 * sn * wl * x1
 					End If
 					r(3) = r(3) + sn * wl * x2 / al
 					r(4) = r(4) + sn * wl * x1 / al

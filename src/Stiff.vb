@@ -135,7 +135,7 @@ Module Stiff
             stwk.Close()
             Return 0
         End If
-        fs = IO.File.OpenWrite(StiffOutput)
+        fs = IO.File.Create(StiffOutput)
         swout = New IO.StreamWriter(fs)
         For ii = 1 To nloadset
             Call LineToVal(stwk.ReadLine(), res1, dmyi, 1)
@@ -363,6 +363,7 @@ Module Stiff
             Next mj
         Next dp
         For dp = 1 To nmax
+            If Math.Abs(a(maxa(dp))) < 0.001 Then a(maxa(dp)) = 1.0
             r(dp) = r(dp) / a(maxa(dp))
         Next dp
         For dp = nmax To 1 Step -1

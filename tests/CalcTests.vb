@@ -31,6 +31,17 @@ Public Class CalcTests
         Assert.Equal(20 * 6.0 / 4, Memb(1).resf(0, 0), 2)
         Assert.Equal({10.0, 10.0}, {Node(0).resf(0, 3), Node(2).resf(0, 3)})
         Assert.Equal(-20 * 600.0 ^ 3 / (48 * EI) * 10, Node(1).resf(0, 1), 2)
+        ' A pin at the roller's member end changes nothing.
+        Memb(1).dati1(3) = 1
+        Ui.Act(Sub() Ui.Click(m.btnCalc))
+        Assert.Equal(-20 * 6.0 / 4, Memb(0).resf(0, 2), 2)
+        Assert.Equal(-20 * 600.0 ^ 3 / (48 * EI) * 10, Node(1).resf(0, 1), 2)
+        ' A load on a vertical spring support is ignored, as warned, and the other load still acts.
+        Node(0).dati1(1) = 4 : Node(0).datf1(4) = 1 : Node(0).datf2(0, 1) = -5
+        Node(2).dati1(1) = 1
+        Ui.Act(Sub() Ui.Click(m.btnCalc))
+        Assert.Contains("2 警告 ： 自由度のない方向に節点荷重が指定されています ( 節点番号 1 )", Messages(m))
+        Assert.Equal(20.0, Node(0).resf(0, 3) + Node(2).resf(0, 3), 2)
     End Sub
 
     <Fact>

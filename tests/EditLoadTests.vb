@@ -40,6 +40,19 @@ Public Class EditLoadTests
         Ui.Act(Sub() Ui.Click(m.mnuEditLoadList))
         Ui.Act(Sub() Ui.Click(m.mnuCalc))
         Assert.Equal(-18.0, Memb(0).resf(0, 0), 1)
+        ' The same 24 kN as one equally spaced point load gives the same moments, midspan too.
+        Dim shapes = {Memb(0).resf(0, 0), Memb(0).resf(0, 1), Memb(0).resf(0, 2)}
+        Ui.Expect(Of frmEditLoad)(Sub(d)
+                                       d.cboListNum.SelectedIndex = 2
+                                       d.cboType1.SelectedIndex = 0 : d.cboType2.SelectedIndex = 0
+                                       d.txtPLoad.Text = "24" : d.txtNLoad.Text = "1"
+                                       Ui.Click(d.btnOk)
+                                   End Sub)
+        Ui.Act(Sub() Ui.Click(m.mnuEditLoadList))
+        Ui.Act(Sub() Ui.Click(m.mnuCalc))
+        For j = 0 To 2
+            Assert.Equal(shapes(j), Memb(0).resf(0, j), 1)
+        Next
         Ui.Act(Sub()
                    m.TabControl1.SelectedIndex = 2
                    m.radLoadItem2.Checked = True

@@ -59,6 +59,15 @@ Public Class LoadCaseTests
         Assert.Equal(2.0, Node(2).resf(2, 1), 2)
         Assert.NotEqual(0.0, Memb(1).resf(2, 0))
         Assert.NotEqual(0.0, Node(1).resf(0, 0))
+        ' In case 1 the displacement alone acts: its X load at node 2 is ignored, as warned.
+        Ui.Expect(Of frmDispCase)(Sub(d)
+                                      d.radCase0.Checked = True
+                                      Ui.Click(d.btnOk)
+                                  End Sub)
+        Ui.Act(Sub() Ui.Click(m.mnuDispCase))
+        Calc(m)
+        Assert.Equal(2.0, Node(2).resf(0, 1), 2)
+        Assert.Equal(0.0, Node(1).resf(0, 0), 6)
         Assert.Empty(Ui.Unexpected)
         m.Dispose()
     End Sub
