@@ -128,7 +128,7 @@ Module PrintModule
                         End If
                     Next
                     If bPrnItem(6) And p(i) > 0 Then PrnContents(16 + i) = p(i)
-                    If bPrnItem(13) And w(i) > 0 Then PrnContents(19 + i) = w(i)
+                    If bPrnItem(13) And w(i) > 0 Then PrnContents(19 + i) = -1
                 End If
                 '------------------------
                 If (LoadFlag(i, 2) <> 0) Or (LoadSet <> 0 And i >= 2) Then
@@ -747,12 +747,12 @@ Module PrintModule
             End If
             ' Y 
             If Node(n).dati1(3) > 0 And System.Math.Abs(Node(n).datf1(6)) > 0.01 Then
-                ' The Y arrow stands above the node. A value above 0.1 puts the head at the top,
-                ' pointing up; any other value points it down at the node.
+                ' The Y arrow stands above the node. A positive value puts the head at the top,
+                ' pointing up; a negative one points it down at the node.
                 x2a = x1 : y2a = y1 - chrx ' 先端
                 x1a = x2a
                 y1a = y1 - 4 * chrx
-                If Node(n).datf1(6) > 0.1 Then
+                If Node(n).datf1(6) > 0.01 Then
                     PrintArrow(g, sp, b, x2a, y2a, x1a, y1a)
                 Else
                     PrintArrow(g, sp, b, x1a, y1a, x2a, y2a)
@@ -767,7 +767,7 @@ Module PrintModule
                 x2a = x1 - chrx : y2a = y1 ' 先端
                 x1a = x2a - 4 * chrx
                 y1a = y1
-                If Node(n).datf2(nLoad, 0) > 0.1 Then
+                If Node(n).datf2(nLoad, 0) > 0.01 Then
                     PrintArrow(g, sp, b, x1a, y1a, x2a, y2a)
                 Else
                     PrintArrow(g, sp, b, x2a, y2a, x1a, y1a)
@@ -779,7 +779,7 @@ Module PrintModule
                 x2a = x1 : y2a = y1 - chrx ' 先端
                 x1a = x2a
                 y1a = y1 - 4 * chrx
-                If Node(n).datf2(nLoad, 1) > 0.1 Then
+                If Node(n).datf2(nLoad, 1) > 0.01 Then
                     PrintArrow(g, sp, b, x2a, y2a, x1a, y1a)
                 Else
                     PrintArrow(g, sp, b, x1a, y1a, x2a, y2a)
@@ -833,6 +833,7 @@ Module PrintModule
                 End If
             End If
         End If ' if 節点データ 支持条件 
+        fnt.Dispose() : sp.Dispose() : b.Dispose()
     End Sub
     Private Sub PrintMembData(ByVal g As System.Drawing.Graphics, ByVal nContents As Integer, ByVal nLoad As Integer, ByVal n As Integer, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
         ' プロパティの数は切り替えに合わす
@@ -940,6 +941,7 @@ Module PrintModule
                 PrintRotateStr(g, f, h, deg, xa, ya, s3)
             End If
         End If
+        f.Dispose() : b.Dispose()
     End Sub
     ' 図用
     Private Sub PrintLoadArrow(ByVal g As System.Drawing.Graphics, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer, ByVal nDir As Integer) ' 部材荷重の場合 終点への矢印方向
@@ -1155,6 +1157,7 @@ Module PrintModule
         ' pr_line_width.
         sp.Width = nWidth * pr_line_width
         g.DrawLine(sp, CInt(cur_x + x1), CInt(cur_y + y1), CInt(cur_x + x2), CInt(cur_y + y2))
+        sp.Dispose()
     End Sub
     ' x, y : 印刷開始位置  s : 文字列  deg : 文字列の回転角度 度
     Private Sub Print_0(ByRef g As System.Drawing.Graphics, ByVal f As Font, ByVal x As Single, ByVal y As Single, ByVal s As String, Optional ByVal deg As Integer = 0)

@@ -90,8 +90,9 @@ Public Class frmPreview
         End If
 
         ' Setting SelectedIndex raises SelectedIndexChanged. Tag 0 makes the handler ignore it, so
-        ' data_num keeps the value just loaded.
+        ' data_num keeps the value just loaded, and the columns are set from it here.
         cboStyle.Tag = 0
+        PrintPreviewControl1.Columns = data_num
 
         If data_num = 1 Then
             cboStyle.SelectedIndex = 0

@@ -101,13 +101,17 @@ Public Class PrintTests
         Ui.Act(Sub() Ui.Click(m.mnuPrnStyle))
         Ui.Expect(Of frmPreview)(Sub(p)
                                      seen.Add(Rendered(p))
+                                     p.cboStyle.SelectedIndex = 1
                                      Ui.Click(p.btnClose)
                                  End Sub)
         Ui.Act(Sub() Ui.Click(m.mnuPreview))
         ExpectPrinterDialog(Sub(f) DirectCast(f.Controls.Find("combobox_size", True)(0), ComboBox).SelectedItem = "A5")
         Ui.Act(Sub() Ui.Click(m.mnuPageSetup))
-        ' A second preview counts its pages afresh, so paging stops at the last A5 page.
+        ' A second preview shows the two pages a side chosen before, and counts its pages afresh,
+        ' so paging stops at the last A5 page.
         Ui.Expect(Of frmPreview)(Sub(p)
+                                     seen.Add(p.PrintPreviewControl1.Columns)
+                                     p.cboStyle.SelectedIndex = 0
                                      seen.Add(Rendered(p))
                                      For i = 1 To 4 : Ui.Click(p.btnNext) : Next
                                      seen.Add(p.btnNext.Enabled)
@@ -117,7 +121,7 @@ Public Class PrintTests
         ExpectPrinterDialog()
         Ui.Act(Sub() Ui.Click(m.btnPrint))
         Assert.Empty(Ui.Unexpected)
-        Assert.Equal(New Object() {3, 5, False}, seen)
+        Assert.Equal(New Object() {3, 2, 5, False}, seen)
         Dim pdf = Printed(before)
         Assert.Contains("/Count 5", pdf)
         Assert.Matches("/MediaBox \[0 0 420 59[45]\]", pdf)
