@@ -492,11 +492,15 @@ Partial Public Class MainForm
 
         ' ファイルパスを取得する
         msg = CType(sender, ToolStripMenuItem).Text      'ClassをCType
-        ' The file path is taken as the text between the first "(" and the first ")" of the menu
-        ' caption. If the file no longer exists, the click does nothing.
-        pos1 = msg.IndexOf("(") : pos2 = msg.IndexOf(")")
-        If pos1 <> -1 And pos2 <> -1 Then
-            strFile = msg.Substring(pos1 + 1, pos2 - pos1 - 1)
+        ' The caption is "name (path)", and either may hold parentheses: the path is the text
+        ' after the " (" whose preceding name is the path's own, up to the last ")". If the file no
+        ' longer exists, the click does nothing.
+        pos1 = msg.IndexOf(" (") : pos2 = msg.LastIndexOf(")")
+        Do While pos1 <> -1 AndAlso pos2 > pos1 + 1 AndAlso msg.Substring(0, pos1) <> GetCurName(msg.Substring(pos1 + 2, pos2 - pos1 - 2))
+            pos1 = msg.IndexOf(" (", pos1 + 1)
+        Loop
+        If pos1 <> -1 And pos2 > pos1 + 1 Then
+            strFile = msg.Substring(pos1 + 2, pos2 - pos1 - 2)
             If System.IO.File.Exists(strFile) Then
                 ShowData(strFile)
             End If

@@ -270,6 +270,7 @@ Partial Public Class MainForm
 
         LoadSet = 0
         DispCase = -1 : WeightCase = 0
+        pr_scale = 100
         CurName = "" '読み込まれたファイル名
         CurPath = "" 'ファイルパス
 
@@ -699,6 +700,7 @@ Partial Public Class MainForm
             End If
 
         End If
+        aColor.Dispose() : aFont.Dispose() : aFont2.Dispose() : aText.Dispose() : aPen.Dispose()
     End Sub
 
     ''' <summary>

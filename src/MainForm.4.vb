@@ -108,7 +108,7 @@ Partial Public Class MainForm
                 LoadArrow(g, xc, yc, x2, y2, LoadList(d).dir)
                 DrawMembStr(g, x1, y1, x2, y2, "", "", LoadList(d).name)
 
-            ElseIf radLoadItem3.Checked And Math.Abs(Memb(n).datf2(tmpDir, 1)) + Math.Abs(Memb(n).datf2(tmpDir, 2)) > 0.1 Then
+            ElseIf radLoadItem3.Checked And Math.Abs(Memb(n).datf2(tmpDir, 0)) + Math.Abs(Memb(n).datf2(tmpDir, 1)) > 0.1 Then
                 '等分布荷重
                 DrawMembStr(g, x1, y1, x2, y2, FloatToStr(Memb(n).datf2(tmpDir, 0), 0),
                             FloatToStr(Memb(n).datf2(tmpDir, 1), 0), "")
@@ -118,6 +118,7 @@ Partial Public Class MainForm
                 Dim ftmp As New Font(USE_FONT, 8)
                 Dim fbt As New SolidBrush(text_color)
                 g.DrawString(FloatToStr(Memb(n).datf1(7), 0), ftmp, fbt, xc + 4, yc + 4)
+                ftmp.Dispose() : fbt.Dispose()
             End If
 
         ElseIf ViewMode = 3 Then
@@ -250,6 +251,7 @@ Partial Public Class MainForm
             End If
 
         End If
+        f.Dispose() : fb.Dispose()
 
     End Sub
 
@@ -378,6 +380,7 @@ Partial Public Class MainForm
         g.RotateTransform(180 * CDbl(r) / Math.PI)
         g.DrawString(s, f, fb, 0, 0)
         g.ResetTransform()
+        fb.Dispose()
 
     End Sub
 
@@ -418,6 +421,7 @@ Partial Public Class MainForm
         Dim p As New Pen(Color.Gray)
         Dim b As New SolidBrush(Color.Gray)
         DrawArrow(g, p, b, x1, y1, xrot, yrot, 2)
+        p.Dispose() : b.Dispose()
 
     End Sub
 

@@ -474,16 +474,17 @@ Partial Public Class MainForm
 
         For i = 0 To nNode
 
-            ' MakeNode keeps coordinates within ±99999, so ten times a non-negative coordinate
-            ' fits the six-digit field.
-            xnum = CType(10.0# * Node(i).datf1(0), Integer)
-            ynum = CType(10.0# * Node(i).datf1(1), Integer)
+            ' MakeNode keeps coordinates within ±99999, so ten times a coordinate shifted by 99999
+            ' is not negative and fits the seven-digit field.
+            xnum = CType(10.0# * (Node(i).datf1(0) + 99999), Integer)
+            ynum = CType(10.0# * (Node(i).datf1(1) + 99999), Integer)
 
-            ' The key is "1", Y×10 in six digits, X×10 in six digits, then the array index in
-            ' three digits. Sorting it orders nodes by Y, then by X, and equal positions keep
-            ' their index order. Example: index 2 at X=150.0, Y=30.5 gives "1000305001500002".
-            strNum(i) = "1" & ynum.ToString("000000") _
-            & xnum.ToString("000000") _
+            ' The key is "1", shifted Y×10 in seven digits, shifted X×10 in seven digits, then the
+            ' array index in three digits. Sorting it orders nodes by Y, then by X, and equal
+            ' positions keep their index order. Example: index 2 at X=150.0, Y=30.5 gives
+            ' "110002951001490002".
+            strNum(i) = "1" & ynum.ToString("0000000") _
+            & xnum.ToString("0000000") _
             & i.ToString("000")
 
             ReDim Preserve NewNode(i)
@@ -590,8 +591,8 @@ Partial Public Class MainForm
 
         x = StrToFloat(txtPosX.Text)
         y = StrToFloat(txtPosY.Text)
-        ' The ±99999 limit keeps ten times a coordinate within the six digits that SortNodeNum
-        ' uses.
+        ' The ±99999 limit keeps ten times a shifted coordinate within the seven digits that
+        ' SortNodeNum uses.
         If x > 99999 Or y > 99999 Or x < -99999 Or y < -99999 Then
             ShowError("入力値に誤りがあります")
             Exit Sub

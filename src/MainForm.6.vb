@@ -106,8 +106,8 @@ Partial Public Class MainForm
 			End If
 		Next I
 
+		Dim PrnFile As IO.FileStream = Nothing
 		Try
-			Dim PrnFile As IO.FileStream
 			Dim sWriteer As IO.StreamWriter
 			Dim PrtPath As String
 
@@ -410,10 +410,11 @@ Partial Public Class MainForm
             sWriteer.Close()
             PrnFile.Close()
 
-            ' The function returns 1 on success and 0 on any exception, after showing the error
-            ' message.
+            ' The function returns 1 on success and 0 on any exception, after closing the file and
+            ' showing the error message.
             DataToXml = 1
         Catch ex As Exception
+            If PrnFile IsNot Nothing Then PrnFile.Close()
             ShowError("ファイルの書き出しに失敗しました")
             DataToXml = 0
 

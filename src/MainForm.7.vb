@@ -33,6 +33,7 @@ Partial Public Class MainForm
         LoadSet = 0
         DispCase = -1
         WeightCase = 0
+        pr_scale = 100
 
         For i = 0 To 3
             UserName(i) = DEF_USER_NAME(i)
@@ -44,8 +45,9 @@ Partial Public Class MainForm
             bPrnLoad(i) = False
         Next
 
+        Dim xmlr As System.Xml.XmlTextReader = Nothing
         Try
-            Dim xmlr As New System.Xml.XmlTextReader(aPath)
+            xmlr = New System.Xml.XmlTextReader(aPath)
             ' With no resolver the reader does not fetch external DTDs or entities named in the
             ' file.
             xmlr.XmlResolver = Nothing
@@ -301,6 +303,7 @@ Partial Public Class MainForm
 
             XmlToData = 1
         Catch ex As Exception
+            If xmlr IsNot Nothing Then xmlr.Close()
             ShowError(ex.Message)
             ShowError("ファイルの読み込みに失敗しました")
             XmlToData = 0

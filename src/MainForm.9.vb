@@ -80,13 +80,16 @@ Partial Public Class MainForm
 	
 	Private Sub lnkNodeUndo_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkNodeUndo.LinkClicked
 		' Undo only works when the last node created is still the newest number and still sits at
-		' the end of the array.
-		If RecentNodeNum <> NodeNum Or Node(nNode).dati1(0) <> NodeNum Then Return
+		' the end of the array, and, as with deletion, it never removes the only node left.
+		If RecentNodeNum <> NodeNum Or Node(nNode).dati1(0) <> NodeNum Or nNode = 0 Then Return
 		Dim i As Integer
 		If nMemb >= 0 Then
 			' A member from the previous node to this one is treated as made together with the
 			' node, so it is removed with it. Any other member that uses the node blocks the undo.
 			If Memb(nMemb).dati1(1) = NodeNum And Memb(nMemb).dati1(0) = NodeNum - 1 Then
+				For i = 0 To nMemb - 1
+					If Memb(i).dati1(0) = NodeNum Or Memb(i).dati1(1) = NodeNum Then ShowError("この節点に関連付けられた部材があるため操作を続行できません") : Return
+				Next
 				nMemb = nMemb - 1
 				InitMembList()
 			Else
@@ -571,9 +574,10 @@ Partial Public Class MainForm
 		If CurPath = "" Then
 			mnuName_Click(sender, e)
 		Else
-			DataToXml("")
-			SetRecentFile(CurPath)
-			DataChanged = 0
+			If DataToXml("") Then
+				SetRecentFile(CurPath)
+				DataChanged = 0
+			End If
 		End If
 	End Sub
 	
@@ -836,6 +840,7 @@ Partial Public Class MainForm
 	Private Sub mnuAbout_Click(sender As Object, e As System.EventArgs) Handles mnuAbout.Click
 		Dim dlg As New frmAbout()
 		dlg.ShowDialog()
+		dlg.Dispose()
 	End Sub
 
 	Private Sub mnuTutrial_Click(sender As Object, e As System.EventArgs) Handles mnuTutrial.Click

@@ -87,13 +87,22 @@ Public Class FileTests
         Ui.Act(Sub() Ui.Click(m.mnuName))
         Assert.Equal({"部材が一つもありません"}, Ui.Messages.ToArray())
         MakeBeam(m)
-        Dim p = Temp("beam.fst.xml")
+        Dim dir = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
+        Dim p = IO.Path.Combine(dir, "beam.fst.xml")
         Ui.ExpectFile(m.SaveFileDialog1, p)
         Ui.Act(Sub() Ui.Click(m.mnuName))
         Assert.Equal("beam - かんたん平面骨組", m.Text)
         MakeNodes(m, 300, 200)
         Ui.Act(Sub() Ui.Click(m.btnSave))
         Assert.Contains("<PositionZ>200</PositionZ>", IO.File.ReadAllText(p))
+        ' A save that cannot be written keeps the changes marked, so File > New still asks.
+        IO.Directory.Delete(dir, True)
+        MakeNodes(m, 600, 200)
+        Ui.Answer(DialogResult.OK)
+        Ui.Act(Sub() Ui.Click(m.btnSave))
+        Ui.Answer(DialogResult.Cancel)
+        Ui.Act(Sub() Ui.Click(m.mnuNew))
+        Assert.Equal({"部材が一つもありません", "ファイルの書き出しに失敗しました", MSG_SAVE_TEXT}, Ui.Messages.ToArray())
         Assert.Empty(Ui.Unexpected)
         m.Dispose()
     End Sub
@@ -129,7 +138,7 @@ Public Class FileTests
 
     <Fact>
     Public Sub RecentFilesAreKeptAcrossStarts()
-        Dim p = Temp("recent.fst.xml")
+        Dim p = Temp("recent (1).fst.xml")
         IO.File.Copy(Frame, p)
         Dim m = Ui.Start(Sub(d) Ui.Click(d.lnkOpen), Sub(f) Ui.ExpectFile(f.OpenFileDialog1, p))
         m.Close()
@@ -144,7 +153,7 @@ Public Class FileTests
         Dim item = {m.mnuRecent0, m.mnuRecent1, m.mnuRecent2, m.mnuRecent3, m.mnuRecent4}.First(Function(x) x.Text.Contains(p))
         Assert.True(item.Available)
         Ui.Act(Sub() Ui.Click(item))
-        Assert.Equal("recent - かんたん平面骨組", m.Text)
+        Assert.Equal("recent (1) - かんたん平面骨組", m.Text)
         Assert.Empty(Ui.Unexpected)
         m.Dispose()
     End Sub

@@ -129,6 +129,13 @@ Public Class NodeTests
         Assert.Equal(-1, nMemb)
         MakeNodes(m, 0, 300)
         Assert.Equal({"1", "2"}, ListItems(m.lstNode))
+        ' With the other node deleted, undo leaves the only node in place.
+        m.lstNode.SetSelected(0, True)
+        Ui.Answer(DialogResult.Yes)
+        Ui.Act(Sub() Ui.Click(m.lnkNodeDelete))
+        Ui.Act(Sub() Ui.Click(m.lnkNodeUndo))
+        Assert.Equal({"2"}, ListItems(m.lstNode))
+        Assert.Empty(Ui.Unexpected)
         m.Dispose()
     End Sub
 
