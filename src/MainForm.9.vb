@@ -82,23 +82,21 @@ Partial Public Class MainForm
 		' Undo only works when the last node created is still the newest number and still sits at
 		' the end of the array, and, as with deletion, it never removes the only node left.
 		If RecentNodeNum <> NodeNum Or Node(nNode).dati1(0) <> NodeNum Or nNode = 0 Then Return
-		Dim i As Integer
+		Dim i, nKeep As Integer
 		If nMemb >= 0 Then
 			' A member from the previous node to this one is treated as made together with the
 			' node, so it is removed with it. Any other member that uses the node blocks the undo.
-			If Memb(nMemb).dati1(1) = NodeNum And Memb(nMemb).dati1(0) = NodeNum - 1 Then
-				For i = 0 To nMemb - 1
-					If Memb(i).dati1(0) = NodeNum Or Memb(i).dati1(1) = NodeNum Then ShowError("この節点に関連付けられた部材があるため操作を続行できません") : Return
-				Next
-				nMemb = nMemb - 1
+			nKeep = nMemb
+			If Memb(nMemb).dati1(1) = NodeNum And Memb(nMemb).dati1(0) = NodeNum - 1 Then nKeep = nMemb - 1
+			For i = 0 To nKeep
+				If Memb(i).dati1(0) = NodeNum Or Memb(i).dati1(1) = NodeNum Then
+					ShowError("この節点に関連付けられた部材があるため操作を続行できません")
+					Return
+				End If
+			Next
+			If nKeep < nMemb Then
+				nMemb = nKeep
 				InitMembList()
-			Else
-				For i = 0 To nMemb
-					If Memb(i).dati1(0) = NodeNum Or Memb(i).dati1(1) = NodeNum Then
-						ShowError("この節点に関連付けられた部材があるため操作を続行できません")
-						Return
-					End If
-				Next
 			End If
 		End If
 		' Steps the numbering back so the next new node gets the same number again.
