@@ -377,7 +377,7 @@ Partial Public Class MainForm
         xo = x1 + (3 + h) * Math.Sin(r)
         yo = y1 - (3 + h) * Math.Cos(r)
         g.TranslateTransform(xo, yo)
-        g.RotateTransform(180 * CDbl(r) / Math.PI)
+        g.RotateTransform(180 * r / Math.PI)
         g.DrawString(s, f, fb, 0, 0)
         g.ResetTransform()
         fb.Dispose()

@@ -428,7 +428,7 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Sub mnuCalc_Click(sender As Object, e As System.EventArgs) Handles mnuCalc.Click
-		Dim i, ip, j, k As Integer
+		Dim i, ip, j As Integer
 
 		lvMessage.Items.Clear()
 		ShowMessage("処理を開始します", 0)
@@ -493,8 +493,7 @@ Partial Public Class MainForm
 							End If
 						Next
 					Next
-					k = DoCalc(nNode, nMemb, fac, 2, NodeIndex, MaxNodeNum, nSupBane, 0)
-					If k = 0 Then
+					If DoCalc(nNode, nMemb, fac, 2, NodeIndex, MaxNodeNum, nSupBane, 0) = 0 Then
 						ErrFlag = 1
 					End If
 				End If

@@ -1611,11 +1611,7 @@ Module MainModule
 
 
 	Public Function PutTagClose(ByVal strTag As String) As String
-		Dim buf As String
-
-		buf = "</" + strTag + ">"
-
-		Return buf
+		Return "</" + strTag + ">"
 	End Function
 
 	Public Function PutElement(ByVal strTag As String, ByVal strVal As String, _
@@ -1648,9 +1644,7 @@ Module MainModule
 	End Function
 
 	Public Function MakeAttr(ByVal strName As String, ByVal strVal As String) As String
-		Dim buf As String = " " + strName + "='" + Trim(strVal) + "'"
-
-		Return buf
+		Return " " + strName + "='" + Trim(strVal) + "'"
 	End Function
 
 	''' <summary>

@@ -59,7 +59,7 @@ Module PrintModule
     Public pr_bane_index As Integer
     '初期化
     Public Sub SetPrnContents(ByVal LoadFlag(,) As Integer, ByVal LoadSet As Integer, ByVal MaxLoad As Integer, ByRef FirstIndex As Integer, ByRef LastIndex As Integer)
-        Dim i As Integer, j As Integer, k As Integer, l As Integer, n1 As Integer, n2 As Integer, m As Integer
+        Dim i As Integer, j As Integer, k As Integer, n1 As Integer, n2 As Integer
         ' PrnContents の初期化
         For i = 0 To MAX_PRN_CONTENTS
             PrnContents(i) = 0
@@ -158,7 +158,7 @@ Module PrintModule
     Public Sub SetPrnNodePos(ByVal Outline() As Double)
         Dim n_w As Integer
         Dim n_h As Integer
-        Dim w_max As Integer, h_max As Integer, w1 As Integer, h1 As Integer
+        Dim w_max As Integer, h_max As Integer, w1 As Integer
         Dim dist As Double
         Dim rate As Double
         Dim rate_w As Double
@@ -220,7 +220,7 @@ Module PrintModule
         ' chry is the line height of the 8 point font on this Graphics, and chrx, half of it, is
         ' the column unit for every table and label position.
         chry = fnt.GetHeight(g)
-        chrx = CSng(chry / 2)
+        chrx = chry / 2
         line_h = 1.5 * chry
         pr_line_width = 0.7 ' 実描画幅
         origin_width = page_width ' 仮に入力 用紙をA4にすると　一応 .15mm 単位
@@ -390,7 +390,6 @@ Module PrintModule
         Next
         '--------------------------支点記号
         Dim pts(2) As Point
-        Dim fnt1 As Font = New Font(PR_MINCHO, FONT_SIZE2)
         For i = 0 To nNode
             ' Types 1 and 2 draw a triangle with its apex on the node and its base r below. Type 2
             ' adds a line under the base.
@@ -486,7 +485,7 @@ Module PrintModule
         Dim i As Integer
         Dim j As Integer
         Dim fnt1 As System.Drawing.Font = New System.Drawing.Font(PR_MINCHO, FONT_SIZE2)
-        Dim s1, st As String
+        Dim s1 As String
         s1 = "節点番号    X方向      Y方向"
         Print_0(g, fnt1, 0, 0, s1, 0)
         Print_0(g, fnt1, 35 * chrx, 0, s1, 0)
@@ -1059,7 +1058,6 @@ Module PrintModule
         Dim p As Double
         Dim q As Double
         Dim x As Double
-        Dim y As Double
 
         L = System.Math.Sqrt(CDbl((x2 - x1) * (x2 - x1) + (y2 - y1) * (y2 - y1))) ' 距離
         mi = -mi
@@ -1535,7 +1533,7 @@ Module PrintModule
     ' tp : 1=水平  2=左端垂直  3=右端垂直   4=始端→終端
     ' 始端 終端の x y 座標は固定     tp=1の時 始端は原点　ラフ
     Private Sub PrintGuide(ByRef g As System.Drawing.Graphics, ByVal f As Font, ByVal tp As Integer, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal s As String, ByVal chrxg As Single, ByVal chryg As Single)
-        Dim h As Integer, i As Integer, xa As Single
+        Dim h As Integer, xa As Single
         ' A zero-length guide draws nothing.
         If System.Math.Abs(x1 - x2) + System.Math.Abs(y1 - y2) < 0.001 Then Exit Sub
         h = s.Length

@@ -319,7 +319,7 @@ Module Stiff
         End If
     End Sub
     Private Function Gauss(ByRef a() As Double, ByRef maxa() As Integer, ByVal nmax As Integer, ByRef r() As Double, ByVal isw As Integer) As Integer
-        Dim bv, dp, iw, iu, ma, mi, mj, mk, mij, mjj, kk, mh(), mii As Integer, pp As Double
+        Dim bv, dp, iw, iu, mi, mj, mk, mij, mjj, kk, mh(), mii As Integer, pp As Double
         ReDim mh(nmax)
         mh(0) = 1 : mh(1) = 1
         ' isw 0 factors a in place, storing multipliers above the diagonal. isw 2 only rebuilds mh
@@ -340,7 +340,6 @@ Module Stiff
                     mi = maxa(dp) + dp - iw : If bv < iw - 1 Then iu = bv Else iu = iw - 1
                     For mk = kk To iu
                         mij = maxa(iw) + iw - mk : mjj = maxa(dp) + dp - mk
-                        ma = maxa(mk)
                         a(mi) = a(mi) - a(mij) * a(mjj)
                     Next mk
                 Next iw
@@ -376,8 +375,8 @@ Module Stiff
     Private Function LoadSet(ByVal nmax As Integer, ByRef vect() As Double, ByVal npld As Integer, _
         ByVal ncmq As Integer, ByVal maxd As Integer) As Integer
         Dim i, j, idd, jdd, cmqn As Integer, d() As Integer, res1(6) As Double,
-            res2(6) As Double, swk(6) As Double, bb(2) As Double, swk0() As Double
-        ReDim d(6), swk0(7)
+            res2(6) As Double, swk(6) As Double, bb(2) As Double
+        ReDim d(6)
         For i = 0 To nmax
             vect(i) = 0.0
         Next i
@@ -452,9 +451,9 @@ Module Stiff
     Private Function Stress(ByVal sw As IO.StreamWriter, ByRef vect() As Double, _
         ByVal nmax As Integer) As Integer
         Dim i, j, idd, jdd, imem As Integer,
-            aa(), stt(), elf(), hl(),
+            aa(), stt(), elf(),
             bb(), cc(), swk0(), jdsp() As Double, rd() As Integer, s As String
-        ReDim rd(6), aa(6), stt(6), elf(6), hl(6), bb(6), cc(1), swk0(6), jdsp(2)
+        ReDim rd(6), aa(6), stt(6), elf(6), bb(6), cc(1), swk0(6), jdsp(2)
         'ÍŞËŞÙ‚ÌÚ°Ìß‹y‚Ñí°ØÚ°Ìß
         For imem = 1 To maxm
             Call MembMatrix(imem, cc, 0)
