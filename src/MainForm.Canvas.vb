@@ -606,11 +606,11 @@ Partial Public Class MainForm
             If Memb(i).dati2(0) <> 2 Then
                 n += 1
                 ReDim Preserve tmpMemb(n)
-                ReDim tmpMemb(n).dati1(9)
-                ReDim tmpMemb(n).dati2(5)
-                ReDim tmpMemb(n).datf1(11)
-                ReDim tmpMemb(n).datf2(2, 13)
-                ReDim tmpMemb(n).resf(2, 13)
+                ReDim tmpMemb(n).dati1(A_MEMB_DATI1)
+                ReDim tmpMemb(n).dati2(A_MEMB_DATI2)
+                ReDim tmpMemb(n).datf1(A_MEMB_DATF1)
+                ReDim tmpMemb(n).datf2(MAX_LOAD, A_MEMB_DATF2)
+                ReDim tmpMemb(n).resf(MAX_LOAD, A_MEMB_RESF)
                 tmpMemb(n) = Memb(i)
             End If
         Next i
@@ -636,7 +636,7 @@ Partial Public Class MainForm
         Dim HgtPanel As Integer
         Dim w As Integer
 
-        HgtPanel = PanelScroll.Height - 8
+        HgtPanel = PanelScroll.Height - 2 * CANVAS_GAP
         If OrgX + CInt(Outline(0) / LenPix) < CANVAS_MARGIN_X - 1 Then        '-1はOutline(0)近傍をわずかに確保し、切れるのを防ぐため
             ' For example, Outline(0) = -3 with LenPix 0.05 is -60 px, so OrgX becomes 120 to keep
             ' the 60 px margin.

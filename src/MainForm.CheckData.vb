@@ -95,7 +95,7 @@ Partial Public Class MainForm
         Next
 
         If nMemb < 0 Then
-            ShowMessage("部材が一つもありません", 3)
+            ShowMessage("部材が一つもありません", IMG_ERROR)
             CheckData = 1
             Exit Function
         End If
@@ -131,11 +131,11 @@ Partial Public Class MainForm
                     If Node(i).dati1(1) = 1 Or Node(i).dati1(1) = 3 Or Node(i).dati1(1) = 4 Then
                         StrTemp = "自由度のない方向に節点荷重が指定されています " _
                             & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                        ShowMessage(StrTemp, 2)
+                        ShowMessage(StrTemp, IMG_WARNING)
                     ElseIf j = 2 And LoadSet = 1 Then
                         StrTemp = "荷重条件3に指定された節点荷重は無視されます " _
                             & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                        ShowMessage(StrTemp, 2)
+                        ShowMessage(StrTemp, IMG_WARNING)
                     Else
                         LoadFlag(j, 0) += 1
                     End If
@@ -144,11 +144,11 @@ Partial Public Class MainForm
                     If Node(i).dati1(1) > 0 Then
                         StrTemp = "自由度のない方向に節点荷重が指定されています " _
                             & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                        ShowMessage(StrTemp, 2)
+                        ShowMessage(StrTemp, IMG_WARNING)
                     ElseIf j = 2 And LoadSet = 1 Then
                         StrTemp = "荷重条件3に指定された節点荷重は無視されます " _
                             & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                        ShowMessage(StrTemp, 2)
+                        ShowMessage(StrTemp, IMG_WARNING)
                     Else
                         LoadFlag(j, 0) += 1
                     End If
@@ -157,11 +157,11 @@ Partial Public Class MainForm
                     If Node(i).dati1(1) = 3 Then
                         StrTemp = "自由度のない方向に節点荷重が指定されています " _
                             & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                        ShowMessage(StrTemp, 2)
+                        ShowMessage(StrTemp, IMG_WARNING)
                     ElseIf j = 2 And LoadSet = 1 Then
                         StrTemp = "荷重条件3に指定された節点荷重は無視されます " _
                             & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                        ShowMessage(StrTemp, 2)
+                        ShowMessage(StrTemp, IMG_WARNING)
                     Else
                         LoadFlag(j, 0) += 1
                     End If
@@ -176,7 +176,7 @@ Partial Public Class MainForm
                     ErrHit += 1
                     StrTemp = "鉛直バネ支点のバネの値が入力されていません " _
                         & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                    ShowMessage(StrTemp, 3)
+                    ShowMessage(StrTemp, IMG_ERROR)
                 Else
                     nSupBane += 1
                 End If
@@ -186,15 +186,15 @@ Partial Public Class MainForm
 
         If nSupH = 0 Then
             ErrHit += 1
-            ShowMessage("X方向に関する変位の拘束がありません", 3)
+            ShowMessage("X方向に関する変位の拘束がありません", IMG_ERROR)
         End If
         If nSupV = 0 Then
             ErrHit += 1
-            ShowMessage("Y方向に関する変位の拘束がありません", 3)
+            ShowMessage("Y方向に関する変位の拘束がありません", IMG_ERROR)
         End If
         If nBane = 0 Then
             ErrHit += 1
-            ShowMessage("節点の自由度が一つもありません", 3)
+            ShowMessage("節点の自由度が一つもありません", IMG_ERROR)
         End If
 
         ' NodeIndex maps a node number to its position in Node, so node numbers must lie in 0 to
@@ -220,22 +220,22 @@ Partial Public Class MainForm
             If Memb(i).dati1(4) < 1 Then
                 StrTemp = "断面リストが指定されていません " _
                     & "( 部材 " & GetMembMark(Memb(i).dati1(0), Memb(i).dati1(1)) & " )"
-                ShowMessage(StrTemp, 3)
+                ShowMessage(StrTemp, IMG_ERROR)
                 ErrHit += 1
             ElseIf Memb(i).datf1(0) < 0.1 Then
                 StrTemp = "ヤング係数が入力されていません " _
                     & "( 部材 " & GetMembMark(Memb(i).dati1(0), Memb(i).dati1(1)) & " )"
-                ShowMessage(StrTemp, 3)
+                ShowMessage(StrTemp, IMG_ERROR)
                 ErrHit += 1
             ElseIf Memb(i).datf1(2) < 0.1 Then
                 StrTemp = "断面積が入力されていません " _
                     & "( 部材 " & GetMembMark(Memb(i).dati1(0), Memb(i).dati1(1)) & " )"
-                ShowMessage(StrTemp, 3)
+                ShowMessage(StrTemp, IMG_ERROR)
                 ErrHit += 1
             ElseIf Memb(i).datf1(4) < 0.0001 And (Memb(i).dati1(2) = 0 Or Memb(i).dati1(3) = 0) Then
                 StrTemp = "断面2次モーメントが入力されていません " _
                     & "( 部材 " & GetMembMark(Memb(i).dati1(0), Memb(i).dati1(1)) & " )"
-                ShowMessage(StrTemp, 3)
+                ShowMessage(StrTemp, IMG_ERROR)
                 ErrHit += 1
             End If
 
@@ -268,13 +268,13 @@ Partial Public Class MainForm
                         If Math.Abs(yK - yJ) < 0.1 Then
                             StrTemp = "部材荷重の作用方向に誤りがあります " _
                                 & "( 部材 " & GetMembMark(Memb(i).dati1(0), Memb(i).dati1(1)) & " )"
-                            ShowMessage(StrTemp, 2)
+                            ShowMessage(StrTemp, IMG_WARNING)
                         End If
                     ElseIf dire = 0 Or dire = 1 Then '部材に対して部材座標X方向か部材座標Y方向に作用
                         If Math.Abs(xK - xJ) < 0.1 Then
                             StrTemp = "部材荷重の作用方向に誤りがあります " _
                                 & "( 部材 " & GetMembMark(Memb(i).dati1(0), Memb(i).dati1(1)) & " )"
-                            ShowMessage(StrTemp, 2)
+                            ShowMessage(StrTemp, IMG_WARNING)
                         End If
                     End If
                 End If
@@ -282,7 +282,7 @@ Partial Public Class MainForm
                     If j = 2 And LoadSet = 1 Then
                         StrTemp = "荷重条件3に指定された部材荷重は無視されます " _
                             & "( 部材 " & GetMembMark(Memb(i).dati1(0), Memb(i).dati1(1)) & " )"
-                        ShowMessage(StrTemp, 2)
+                        ShowMessage(StrTemp, IMG_WARNING)
                     Else
                         LoadFlag(j, 1) += 1
                     End If
@@ -295,7 +295,7 @@ Partial Public Class MainForm
             If Node(i).dati2(5) = 0 Then
                 StrTemp = "部材に関連づけられない節点があります " _
                     & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                ShowMessage(StrTemp, 3)
+                ShowMessage(StrTemp, IMG_ERROR)
                 ErrHit += 1
             End If
         Next
@@ -309,14 +309,14 @@ Partial Public Class MainForm
         Next
         If DispCase < 0 Then
             If SuppFlag = 0 Then
-                ShowMessage("荷重が指定されていません", 3)
+                ShowMessage("荷重が指定されていません", IMG_ERROR)
                 ErrHit += 1
             End If
         Else
             ' Ordinary loads in the forced-displacement case are warned about, then dropped by
             ' zeroing their counts.
             If LoadFlag(DispCase, 2) > 0 Then
-                ShowMessage("強制変位の荷重条件にあるすべての荷重を無視します", 2)
+                ShowMessage("強制変位の荷重条件にあるすべての荷重を無視します", IMG_WARNING)
             End If
             LoadFlag(DispCase, 0) = 0
             LoadFlag(DispCase, 1) = 0
@@ -327,7 +327,7 @@ Partial Public Class MainForm
                         If Math.Abs(Node(i).datf1(5 + j)) < 0.01 Then
                             StrTemp = DirStr(j) & "の強制変位量が指定されていません " _
                                 & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                            ShowMessage(StrTemp, 3)
+                            ShowMessage(StrTemp, IMG_ERROR)
                             ErrHit += 1
                         Else
                             LoadFlag(DispCase, 0) += 1
@@ -340,11 +340,11 @@ Partial Public Class MainForm
                     ErrHit += 1
                     StrTemp = "鉛直バネ支点に強制変位を与えることはできません " _
                         & "( 節点番号 " & CStr(Node(i).dati1(0)) & " )"
-                    ShowMessage(StrTemp, 3)
+                    ShowMessage(StrTemp, IMG_ERROR)
                 End If
             Next
             If LoadFlag(DispCase, 0) = 0 Then
-                ShowMessage("強制変位の荷重条件に強制変位量の指定がありません", 3)
+                ShowMessage("強制変位の荷重条件に強制変位量の指定がありません", IMG_ERROR)
                 ErrHit += 1
             Else
                 LoadFlag(DispCase, 2) = LoadFlag(DispCase, 0)
@@ -420,9 +420,9 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub ShowMessage(ByVal msg As String, ByVal nIndex As Integer)
         msg = " " & msg
-        If nIndex = 3 Then
+        If nIndex = IMG_ERROR Then
             msg = " エラー ：" & msg
-        ElseIf nIndex = 2 Then
+        ElseIf nIndex = IMG_WARNING Then
             msg = " 警告 ：" & msg
         End If
         lvMessage.Items.Add(msg, nIndex)

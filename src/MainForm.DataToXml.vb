@@ -83,7 +83,7 @@ Partial Public Class MainForm
         WrkStr = ""
 		' This builds a 1-based comma list of the enabled print items, e.g. items 0, 2 and 5 give
 		' "1,3,6". The list stays empty if none are set, and PrintItem is then omitted.
-		For I = 0 To 15
+		For I = 0 To MAX_PRN_ITEM
 			If bPrnItem(I) Then
 				If WrkStr = "" Then
 					WrkStr = CStr(I + 1)

@@ -462,8 +462,8 @@ Partial Public Class MainForm
     '// ファイル名に応じてタイトルバーを設定
     Private Sub SetTitleBar()
         ' An empty CurName gives an untitled caption.
-        If CurName = "" Then Me.Text = "無題 - かんたん平面骨組" _
-        Else Me.Text = CurName & " - かんたん平面骨組"
+        If CurName = "" Then Me.Text = TITLE_NONE & " - " & JOB_NAME _
+        Else Me.Text = CurName & " - " & JOB_NAME
     End Sub
 
     '// 節点番号で並び替え
@@ -488,11 +488,11 @@ Partial Public Class MainForm
             & i.ToString("000")
 
             ReDim Preserve NewNode(i)
-            ReDim NewNode(i).dati1(5)
-            ReDim NewNode(i).dati2(9)
-            ReDim NewNode(i).datf1(9)
-            ReDim NewNode(i).datf2(2, 7)
-            ReDim NewNode(i).resf(2, 9)
+            ReDim NewNode(i).dati1(A_NODE_DATI1)
+            ReDim NewNode(i).dati2(A_NODE_DATI2)
+            ReDim NewNode(i).datf1(A_NODE_DATF1)
+            ReDim NewNode(i).datf2(MAX_LOAD, A_NODE_DATF2)
+            ReDim NewNode(i).resf(MAX_LOAD, A_NODE_RESF)
 
             NewNode(i) = Node(i)
             ' The old node number is kept in dati2(5) so member ends can still be matched after
@@ -544,11 +544,11 @@ Partial Public Class MainForm
             & Memb(i).dati1(1).ToString("0000") _
             & i.ToString("0000")
             ReDim Preserve NewMemb(i)
-            ReDim NewMemb(i).dati1(9)
-            ReDim NewMemb(i).dati2(5)
-            ReDim NewMemb(i).datf1(11)
-            ReDim NewMemb(i).datf2(2, 13)
-            ReDim NewMemb(i).resf(2, 13)
+            ReDim NewMemb(i).dati1(A_MEMB_DATI1)
+            ReDim NewMemb(i).dati2(A_MEMB_DATI2)
+            ReDim NewMemb(i).datf1(A_MEMB_DATF1)
+            ReDim NewMemb(i).datf2(MAX_LOAD, A_MEMB_DATF2)
+            ReDim NewMemb(i).resf(MAX_LOAD, A_MEMB_RESF)
             NewMemb(i) = Memb(i)
         Next i
 

@@ -31,11 +31,11 @@ Partial Public Class MainForm
 			If Node(i).dati2(4) = 0 Then
 				sel = sel + 1
 				ReDim Preserve BackupNode(sel)
-				ReDim BackupNode(sel).dati1(5)
-				ReDim BackupNode(sel).dati2(9)
-				ReDim BackupNode(sel).datf1(9)
-				ReDim BackupNode(sel).datf2(2, 7)
-				ReDim BackupNode(sel).resf(2, 9)
+				ReDim BackupNode(sel).dati1(A_NODE_DATI1)
+				ReDim BackupNode(sel).dati2(A_NODE_DATI2)
+				ReDim BackupNode(sel).datf1(A_NODE_DATF1)
+				ReDim BackupNode(sel).datf2(MAX_LOAD, A_NODE_DATF2)
+				ReDim BackupNode(sel).resf(MAX_LOAD, A_NODE_RESF)
 				BackupNode(sel) = Node(i)
 			Else
 				' 節点を削除すれる場合は関連する部材も削除する
@@ -353,7 +353,7 @@ Partial Public Class MainForm
 	
 	Private Sub btnZoomIn_Click(sender As Object, e As System.EventArgs) Handles btnZoomIn.Click
 		' Keeps nZoom within 0 to 11.
-		If nZoom >= 11 Then Return
+		If nZoom >= MAX_ZOOM Then Return
 		nZoom += 1
 		SetScale()
 		SetOrg()
@@ -431,7 +431,7 @@ Partial Public Class MainForm
 		Dim i, ip, j As Integer
 
 		lvMessage.Items.Clear()
-		ShowMessage("処理を開始します", 0)
+		ShowMessage("処理を開始します", IMG_INFO)
 
 		' Member sections are set before CheckData validates the model.
 		SetMembSection()
@@ -460,7 +460,7 @@ Partial Public Class MainForm
 		' counts as failure.
 		If DispCase < 0 Then
 			' Case(0), Case(1), (Case(0) + Case(1))による計6ケース検討
-			j = DoCalc(nNode, nMemb, LoadFlag, 2, NodeIndex, MaxNodeNum, nSupBane, 0)
+			j = DoCalc(nNode, nMemb, LoadFlag, MAX_LOAD, NodeIndex, MaxNodeNum, nSupBane, 0)
 			If j = 0 Then
 				ErrFlag = 1
 			End If
@@ -480,7 +480,7 @@ Partial Public Class MainForm
 			fac(DispCase, 0) = 0
 			fac(DispCase, 1) = 0
 			fac(DispCase, 2) = LoadFlag(DispCase, 0)
-			If DoCalc(nNode, nMemb, fac, 2, NodeIndex, MaxNodeNum, nSupBane, LoadFlag(DispCase, 0)) > 0 Then
+			If DoCalc(nNode, nMemb, fac, MAX_LOAD, NodeIndex, MaxNodeNum, nSupBane, LoadFlag(DispCase, 0)) > 0 Then
 				' A second run is made only if another case has LoadFlag(i, 2) > 0. It uses that
 				' case's flags with the chosen case's row zeroed.
 				If nadd > 0 Then
@@ -493,7 +493,7 @@ Partial Public Class MainForm
 							End If
 						Next
 					Next
-					If DoCalc(nNode, nMemb, fac, 2, NodeIndex, MaxNodeNum, nSupBane, 0) = 0 Then
+					If DoCalc(nNode, nMemb, fac, MAX_LOAD, NodeIndex, MaxNodeNum, nSupBane, 0) = 0 Then
 						ErrFlag = 1
 					End If
 				End If
@@ -517,7 +517,7 @@ Partial Public Class MainForm
 		End If
 
 		If ErrFlag = 0 Then
-			ShowMessage("処理は正常終了しました", 1)
+			ShowMessage("処理は正常終了しました", IMG_NORMAL)
 			' Setting SelectedIndex to the value it already has raises no change event, so the
 			' canvas is refreshed here directly.
 			If TabControl1.SelectedIndex = 3 Then
@@ -526,7 +526,7 @@ Partial Public Class MainForm
 				TabControl1.SelectedIndex = 3
 			End If
 		Else
-			ShowMessage("応力計算時にエラーが発生しました", 3)
+			ShowMessage("応力計算時にエラーが発生しました", IMG_ERROR)
 		End If
 
 	End Sub
@@ -622,7 +622,7 @@ Partial Public Class MainForm
 		SetLoadFlag()
 		SortMembNum()
 		SetOutline()
-		SetPrnContents(LoadFlag, LoadSet, 2, pr_cur_contents, pr_max_contents)
+		SetPrnContents(LoadFlag, LoadSet, MAX_LOAD, pr_cur_contents, pr_max_contents)
 		If CurName = "" Then
 			PrintDocument1.DocumentName = TITLE_NONE
 		Else
@@ -659,7 +659,7 @@ Partial Public Class MainForm
 		SetLoadFlag()
 		SortMembNum()
 		SetOutline()
-		SetPrnContents(LoadFlag, LoadSet, 2, pr_cur_contents, pr_max_contents)
+		SetPrnContents(LoadFlag, LoadSet, MAX_LOAD, pr_cur_contents, pr_max_contents)
 		PrintDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings()
 		PrintDialog1.Document = PrintDocument1
 		If PrintDialog1.ShowDialog = DialogResult.OK Then
@@ -800,7 +800,7 @@ Partial Public Class MainForm
 				If nBack(i) > 0 Then
 					sel += 1
 					ReDim Preserve Backup(sel)
-					ReDim Backup(sel).datf(7)
+					ReDim Backup(sel).datf(A_MAT_DATF)
 					Backup(sel) = MatList(i)
 				End If
 			Next

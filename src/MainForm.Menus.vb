@@ -29,7 +29,7 @@ Partial Public Class MainForm
 
         ' Slots 0 to 50 of the dialog arrays are cleared. Slot 0 pairs with the "新規作成" item at
         ' combo index 0, so existing lists are stored from slot 1.
-        For i = 0 To CANVAS_MARGIN_Y
+        For i = 0 To MAX_LOAD_LIST
             For j = 0 To 2
                 For k = 0 To 1
                     frm._dati(i, j, k) = 0
@@ -192,7 +192,7 @@ Partial Public Class MainForm
             ShowInformation("部材荷重リストは登録されていません")
             Exit Sub
         End If
-        If ShowConfirm("使用されていない部材荷重リストを検索して削除します。よろしいですか？", 0) <> DialogResult.OK Then
+        If ShowConfirm("使用されていない部材荷重リストを検索して削除します。よろしいですか？", 0) <> 1 Then
             Exit Sub
         End If
         ReDim nLoad(nLoadList)
@@ -246,7 +246,7 @@ Partial Public Class MainForm
 
         ret = ShowConfirm("部材の始端・終端を一定のルールで再設定します。" &
                                 "よろしいですか？", 0)
-        If ret <> DialogResult.OK Then Exit Sub 'キャンセル
+        If ret <> 1 Then Exit Sub 'キャンセル
         For i = 0 To nMemb
             X1 = Node(Memb(i).dati2(1)).datf1(0)
             Y1 = Node(Memb(i).dati2(1)).datf1(1)
@@ -286,8 +286,8 @@ Partial Public Class MainForm
         Dim i As Integer, j As Integer, num As Integer
 
         Frm.cboListNum.Items.Add("新規作成")
-        For i = 0 To CANVAS_MARGIN_Y
-            For j = 0 To 7
+        For i = 0 To MAX_MAT_LIST
+            For j = 0 To A_MAT_DATF
                 Frm._datf(i, j) = 0
             Next j
             Frm._name(i) = ""
@@ -300,7 +300,7 @@ Partial Public Class MainForm
                 Frm.cboListNum.Items.Add(MatList(i).name)
                 Frm._num(i + 1) = MatList(i).num
                 Frm._name(i + 1) = MatList(i).name
-                For j = 0 To 7
+                For j = 0 To A_MAT_DATF
                     Frm._datf(i + 1, j) = MatList(i).datf(j)
                 Next j
             Next i
@@ -322,7 +322,7 @@ Partial Public Class MainForm
                 InitMatData(i)
                 MatList(i).num = Frm._num(i + 1)
                 MatList(i).name = Frm._name(i + 1)
-                For j = 0 To 7
+                For j = 0 To A_MAT_DATF
                     MatList(i).datf(j) = Frm._datf(i + 1, j)
                 Next j
             Next i
@@ -392,11 +392,11 @@ Partial Public Class MainForm
         If Me.SplitContainer1.Height > 180 Then Me.SplitContainer1.SplitterDistance = Me.SplitContainer1.Height - 180
         If Me.SplitContainer2.Width > 200 Then Me.SplitContainer2.SplitterDistance = Me.SplitContainer2.Width - 200
         Me.PanelScroll.Dock = DockStyle.Fill
-        Me.picCanvas.Left = 4
-        Me.picCanvas.Top = 4
+        Me.picCanvas.Left = CANVAS_GAP
+        Me.picCanvas.Top = CANVAS_GAP
         ' The canvas leaves a 4-pixel border on each side, hence the 8 subtracted.
-        Me.picCanvas.Width = Me.PanelScroll.Width - 8
-        Me.picCanvas.Height = Me.PanelScroll.Height - 8
+        Me.picCanvas.Width = Me.PanelScroll.Width - 2 * CANVAS_GAP
+        Me.picCanvas.Height = Me.PanelScroll.Height - 2 * CANVAS_GAP
     End Sub
 
     Private Sub txtPosX_MouseDown(sender As Object, e As MouseEventArgs) Handles txtPosX.MouseDown
@@ -443,8 +443,8 @@ Partial Public Class MainForm
                 Call UpdateLoadCase()
                 cboFormat.SelectedIndex = ValFormat
                 cboMomentCurve.SelectedIndex = MomentCurve
-                picCanvas.Width = PanelScroll.Width - 8   '枠を除く
-                picCanvas.Height = PanelScroll.Height - 8
+                picCanvas.Width = PanelScroll.Width - 2 * CANVAS_GAP   '枠を除く
+                picCanvas.Height = PanelScroll.Height - 2 * CANVAS_GAP
 
                 SetOutline()    '描画範囲
                 SetOrg()
@@ -471,7 +471,7 @@ Partial Public Class MainForm
         Dim i As Integer
 
         If Frm.ShowDialog() = DialogResult.OK Then
-            If ShowConfirm("選択された荷重条件を削除してもよろしいですか？", 0) = DialogResult.OK Then
+            If ShowConfirm("選択された荷重条件を削除してもよろしいですか？", 0) = 1 Then
                 ' The three load cases are checked independently, and each selected one is
                 ' deleted.
                 For i = 0 To 2

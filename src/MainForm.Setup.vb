@@ -276,7 +276,7 @@ Partial Public Class MainForm
 
         'PrintModule内にあるデータ（globalに変更）
         '----------------------------------------------
-        For i = 0 To 15 '印刷項目
+        For i = 0 To MAX_PRN_ITEM '印刷項目
             bPrnItem(i) = False
 
         Next
@@ -350,7 +350,7 @@ Partial Public Class MainForm
 
     Private Sub SetStatus() 'ステータスの設定
         ' Keeps nZoom inside 0..11 by disabling the button that would step past either end.
-        If nZoom = 11 Then
+        If nZoom = MAX_ZOOM Then
             btnZoomIn.Enabled = False
         Else
             btnZoomIn.Enabled = True
@@ -370,13 +370,13 @@ Partial Public Class MainForm
 
         ' Preserve keeps the other elements, but the inner arrays of element n are re-created, so
         ' calling this on an existing index clears its data.
-        ReDim Node(n).dati1(5) '整数型一次元配列
-        ReDim Node(n).dati2(9)
-        ReDim Node(n).datf1(9) '実数型一次元配列
+        ReDim Node(n).dati1(A_NODE_DATI1) '整数型一次元配列
+        ReDim Node(n).dati2(A_NODE_DATI2)
+        ReDim Node(n).datf1(A_NODE_DATF1) '実数型一次元配列
 
         ' The first dimension (0..2) is the load case, indexed by cboCase1 or cboCase2.
-        ReDim Node(n).datf2(2, 7)
-        ReDim Node(n).resf(2, 9)
+        ReDim Node(n).datf2(MAX_LOAD, A_NODE_DATF2)
+        ReDim Node(n).resf(MAX_LOAD, A_NODE_RESF)
     End Sub
 
     Private Sub InitMembData(ByVal n As Integer)
@@ -384,17 +384,17 @@ Partial Public Class MainForm
         ReDim Preserve Memb(n)
 
         ' The layout matches nodes: the first dimension of datf2 and resf is the load case.
-        ReDim Memb(n).dati1(9)
-        ReDim Memb(n).dati2(5)
-        ReDim Memb(n).datf1(11)
+        ReDim Memb(n).dati1(A_MEMB_DATI1)
+        ReDim Memb(n).dati2(A_MEMB_DATI2)
+        ReDim Memb(n).datf1(A_MEMB_DATF1)
 
-        ReDim Memb(n).datf2(2, 13)
-        ReDim Memb(n).resf(2, 13)
+        ReDim Memb(n).datf2(MAX_LOAD, A_MEMB_DATF2)
+        ReDim Memb(n).resf(MAX_LOAD, A_MEMB_RESF)
     End Sub
 
     Private Sub InitMatData(ByVal n As Integer)
         ReDim Preserve MatList(n)
-        ReDim MatList(n).datf(7)
+        ReDim MatList(n).datf(A_MAT_DATF)
     End Sub
 
     Private Sub InitLoadData(ByVal n As Integer)

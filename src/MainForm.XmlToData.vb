@@ -38,7 +38,7 @@ Partial Public Class MainForm
         For i = 0 To 3
             UserName(i) = DEF_USER_NAME(i)
         Next
-        For i = 0 To 15
+        For i = 0 To MAX_PRN_ITEM
             bPrnItem(i) = False
         Next
         For i = 0 To 2
@@ -114,7 +114,7 @@ Partial Public Class MainForm
                                 ' the name is looked up in the definition of the load type read
                                 ' from the preceding LoadName. If the name is not found the index
                                 ' stays 0 and the value is dropped at the text step.
-                                If nCurParam = 0 Then nCurParam = GetParamIndex(nCurLoadType, GetStrAttr(xmlr, "Name"))
+                                If nCurParam = 0 Then nCurParam = GetParamIndex(nCurLoadType, GetStrAttr(xmlr, tagValName))
                             End If
                     End Select
                 ElseIf xmlr.NodeType = Xml.XmlNodeType.Text Then
@@ -350,8 +350,8 @@ Partial Public Class MainForm
             UpdateLoadCase()
             cboFormat.SelectedIndex = ValFormat
             cboMomentCurve.SelectedIndex = MomentCurve
-            picCanvas.Width = PanelScroll.Width - 8
-            picCanvas.Height = PanelScroll.Height - 8
+            picCanvas.Width = PanelScroll.Width - 2 * CANVAS_GAP
+            picCanvas.Height = PanelScroll.Height - 2 * CANVAS_GAP
             SetOutline()
             SetOrg()
             SetNodePos()
@@ -367,7 +367,7 @@ Partial Public Class MainForm
             SetRecentFile(path)
 
             lvMessage.Items.Clear()
-            ShowMessage("ファイルを読み込みました. 計算結果を表示するには「計算」を実行してください", 1)
+            ShowMessage("ファイルを読み込みました. 計算結果を表示するには「計算」を実行してください", IMG_NORMAL)
         Else
             ' A failed read resets the defaults, so the form does not keep the settings that
             ' XmlToData had already changed.
@@ -429,7 +429,7 @@ Partial Public Class MainForm
         If params.Count > 0 Then
             For i = 0 To params.Count - 1
                 nItem = StrToInt(Trim(params(i))) - 1
-                If nItem > -1 And nItem <= 15 Then bPrnItem(nItem) = True
+                If nItem > -1 And nItem <= MAX_PRN_ITEM Then bPrnItem(nItem) = True
             Next
         End If
     End Sub
