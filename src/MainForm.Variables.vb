@@ -21,7 +21,7 @@ Partial Public Class MainForm
     '
 #End Region
 
-#Region "データAPI X28"
+#Region "データAPI"
 
     ' ユーザの解析条件名
 #End Region
