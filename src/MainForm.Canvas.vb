@@ -75,7 +75,7 @@ Partial Public Class MainForm
         Dim d As Integer
         Dim xd As Integer
         Dim yd As Integer
-        Dim tmpDir As Integer
+        Dim idx As Integer
 
         If ViewMode = 1 Then
 
@@ -93,27 +93,27 @@ Partial Public Class MainForm
 
             '部材名表示
             If chkMembName.Checked And Memb(n).dati1(4) > 0 Then
-                tmpDir = GetMatIndex(Memb(n).dati1(4))
-                If tmpDir > -1 Then
-                    DrawMembStr(g, x1, y1, x2, y2, "", "", MatList(tmpDir).name)
+                idx = GetMatIndex(Memb(n).dati1(4))
+                If idx > -1 Then
+                    DrawMembStr(g, x1, y1, x2, y2, "", "", MatList(idx).name)
                 End If
             End If
 
         ElseIf ViewMode = 2 Then
 
             ' dati1(5 + case) holds a load code per case, so the case combo index picks the slot.
-            tmpDir = cboCase1.SelectedIndex
-            If radLoadItem2.Checked And GetLoadIndex(Memb(n).dati1(5 + tmpDir)) > -1 Then        '部材荷重
-                d = GetLoadIndex(Memb(n).dati1(5 + tmpDir))
+            idx = cboCase1.SelectedIndex
+            If radLoadItem2.Checked And GetLoadIndex(Memb(n).dati1(5 + idx)) > -1 Then        '部材荷重
+                d = GetLoadIndex(Memb(n).dati1(5 + idx))
                 LoadArrow(g, xc, yc, x2, y2, LoadList(d).dir)
                 DrawMembStr(g, x1, y1, x2, y2, "", "", LoadList(d).name)
 
-            ElseIf radLoadItem3.Checked And Math.Abs(Memb(n).datf2(tmpDir, 0)) + Math.Abs(Memb(n).datf2(tmpDir, 1)) > 0.1 Then
+            ElseIf radLoadItem3.Checked And Math.Abs(Memb(n).datf2(idx, 0)) + Math.Abs(Memb(n).datf2(idx, 1)) > 0.1 Then
                 '等分布荷重
-                DrawMembStr(g, x1, y1, x2, y2, FloatToStr(Memb(n).datf2(tmpDir, 0), 0),
-                            FloatToStr(Memb(n).datf2(tmpDir, 1), 0), "")
+                DrawMembStr(g, x1, y1, x2, y2, FloatToStr(Memb(n).datf2(idx, 0), 0),
+                            FloatToStr(Memb(n).datf2(idx, 1), 0), "")
 
-            ElseIf radLoadItem5.Checked And Memb(n).datf1(7) > 0.01 And tmpDir = WeightCase Then
+            ElseIf radLoadItem5.Checked And Memb(n).datf1(7) > 0.01 And idx = WeightCase Then
                 LoadArrow(g, xc, yc, x2, y2, 1)
                 Dim ftmp As New Font(USE_FONT, 8)
                 Dim fbt As New SolidBrush(text_color)
@@ -123,42 +123,42 @@ Partial Public Class MainForm
 
         ElseIf ViewMode = 3 Then
 
-            tmpDir = cboCase2.SelectedIndex
+            idx = cboCase2.SelectedIndex
             If ErrFlag <> 0 Or radResultItem0.Checked Then
                 Exit Sub
             End If
             ' A case with LoadFlag(case, 2) = 0 is still drawn when it is case 2 or later and
             ' LoadSet is nonzero.
-            If LoadFlag(tmpDir, 2) = 0 AndAlso Not (tmpDir >= 2 AndAlso LoadSet <> 0) Then        '計算対象ケースかどうか
+            If LoadFlag(idx, 2) = 0 AndAlso Not (idx >= 2 AndAlso LoadSet <> 0) Then        '計算対象ケースかどうか
                 Exit Sub
             End If
 
             If radResultItem2.Checked Then          'MC
                 If MomentCurve > 0 Then
-                    DrawMomentCurve(g, x1, y1, x2, y2, n, tmpDir)
+                    DrawMomentCurve(g, x1, y1, x2, y2, n, idx)
                 End If
 
                 DrawMembStr(g, x1, y1, x2, y2,
-                            ResultVal(Memb(n).resf(tmpDir, 0)),
-                            ResultVal(Memb(n).resf(tmpDir, 2)),
-                            ResultVal(Memb(n).resf(tmpDir, 1)))
+                            ResultVal(Memb(n).resf(idx, 0)),
+                            ResultVal(Memb(n).resf(idx, 2)),
+                            ResultVal(Memb(n).resf(idx, 1)))
 
             ElseIf radResultItem3.Checked Then      'Qs
                 DrawMembStr(g, x1, y1, x2, y2,
-                            ResultVal(Memb(n).resf(tmpDir, 3)),
-                            ResultVal(Memb(n).resf(tmpDir, 4)), "")
+                            ResultVal(Memb(n).resf(idx, 3)),
+                            ResultVal(Memb(n).resf(idx, 4)), "")
 
             ElseIf radResultItem4.Checked Then      'CT
                 ' Both ends near zero means there is no axial force to show.
-                If Math.Abs(Memb(n).resf(tmpDir, 5)) + Math.Abs(Memb(n).resf(tmpDir, 6)) < 0.01 Then   '値がゼロなら表示しない
+                If Math.Abs(Memb(n).resf(idx, 5)) + Math.Abs(Memb(n).resf(idx, 6)) < 0.01 Then   '値がゼロなら表示しない
                     Exit Sub
                 End If
 
                 ' When N(i) = -N(j), a single magnitude is shown with C when N(i) is positive and
                 ' T otherwise. Otherwise the two end values are printed separately.
-                If Math.Abs(Memb(n).resf(tmpDir, 5) + Memb(n).resf(tmpDir, 6)) < 0.01 Then    'N(i)=-N(j)の場合は符号付き表示
-                    Dim str As String = ResultVal(Math.Abs(Memb(n).resf(tmpDir, 5)))
-                    If Memb(n).resf(tmpDir, 5) > 0.01 Then
+                If Math.Abs(Memb(n).resf(idx, 5) + Memb(n).resf(idx, 6)) < 0.01 Then    'N(i)=-N(j)の場合は符号付き表示
+                    Dim str As String = ResultVal(Math.Abs(Memb(n).resf(idx, 5)))
+                    If Memb(n).resf(idx, 5) > 0.01 Then
                         str &= " C"
                     Else
                         str &= " T"
@@ -167,8 +167,8 @@ Partial Public Class MainForm
 
                 Else                                                                 'N(i)またはN(j)が0の場合
                     DrawMembStr(g, x1, y1, x2, y2,
-                                ResultVal(Memb(n).resf(tmpDir, 5)),
-                                ResultVal(Memb(n).resf(tmpDir, 6)), "")
+                                ResultVal(Memb(n).resf(idx, 5)),
+                                ResultVal(Memb(n).resf(idx, 6)), "")
                 End If
 
             End If
@@ -565,7 +565,7 @@ Partial Public Class MainForm
         Dim val2 As String = ""
         Dim f As Integer = -1
         Dim i As Integer
-        Dim d As Integer
+        Dim ni As Integer
 
         ' The text is split on "-". The pieces are converted to Integer implicitly, so text that
         ' is not a number raises an exception.
@@ -574,13 +574,13 @@ Partial Public Class MainForm
             Return -1
         End If
 
-        d = val1
-        Dim nn As Integer = val2
+        ni = val1
+        Dim nj As Integer = val2
         ' The first member joining the two nodes in either direction is returned. Two members on
         ' the same node pair cannot be told apart.
         For i = 0 To nMemb
-            If (Memb(i).dati1(0) = d And Memb(i).dati1(1) = nn) Or
-                (Memb(i).dati1(0) = nn And Memb(i).dati1(1) = d) Then            '始終点が逆の場合も
+            If (Memb(i).dati1(0) = ni And Memb(i).dati1(1) = nj) Or
+                (Memb(i).dati1(0) = nj And Memb(i).dati1(1) = ni) Then            '始終点が逆の場合も
                 f = i
                 Exit For
             End If

@@ -82,9 +82,9 @@ Partial Public Class MainForm
     ''' positions.
     ''' </summary>
     Private Function CheckData() As Integer
-        Dim i, j, k, Index As Integer, ErrHit As Integer, SuppFlag, dire As Integer
+        Dim i, j, k, LoadNum As Integer, ErrHit As Integer, nLoadCase, dire As Integer
         Dim xJ, yJ, xK, yK As Double, StrTemp As String, ldf As Double
-        Dim Ncnd, LoadType As Integer, nSupH, nSupV As Integer, nBane As Integer
+        Dim LoadIdx, nWeight As Integer, nSupH, nSupV As Integer, nFreeNode As Integer
         Dim DirStr() As String
 
         ErrHit = 0
@@ -104,10 +104,10 @@ Partial Public Class MainForm
         nSupV = 0
         MaxNodeNum = 0
         nSupBane = 0
-        nBane = 0
+        nFreeNode = 0
         For i = 0 To nNode
             Node(i).dati2(5) = 0
-            ' Codes 1 and 3 restrain both X and Y, and code 2 only Y. nBane counts the nodes whose
+            ' Codes 1 and 3 restrain both X and Y, and code 2 only Y. nFreeNode counts the nodes whose
             ' code is not 3.
             If Node(i).dati1(1) = 1 Or Node(i).dati1(1) = 3 Then
                 nSupH += 1
@@ -119,7 +119,7 @@ Partial Public Class MainForm
                 MaxNodeNum = Node(i).dati1(0)
             End If
             If Node(i).dati1(1) <> 3 Then
-                nBane += 1
+                nFreeNode += 1
             End If
 
             '節点の拘束されている自由度方向に節点荷重が入力されていないかチェック
@@ -192,7 +192,7 @@ Partial Public Class MainForm
             ErrHit += 1
             ShowMessage("Y方向に関する変位の拘束がありません", IMG_ERROR)
         End If
-        If nBane = 0 Then
+        If nFreeNode = 0 Then
             ErrHit += 1
             ShowMessage("節点の自由度が一つもありません", IMG_ERROR)
         End If
@@ -250,17 +250,17 @@ Partial Public Class MainForm
             '部材軸方向に作用する部材荷重や自重に対するチェック
             For j = 0 To 2
                 ldf = 0
-                Index = Memb(i).dati1(5 + j)
+                LoadNum = Memb(i).dati1(5 + j)
                 For k = 0 To 6
                     ldf += Math.Abs(Memb(i).datf2(j, k))
                 Next
-                LoadType = 0
+                nWeight = 0
                 If Memb(i).datf1(7) > 0.01 And j = WeightCase Then
-                    LoadType += 1
+                    nWeight += 1
                 End If
-                Ncnd = GetLoadIndex(Index)
-                If Ncnd > -1 Then
-                    dire = LoadList(Ncnd).dir
+                LoadIdx = GetLoadIndex(LoadNum)
+                If LoadIdx > -1 Then
+                    dire = LoadList(LoadIdx).dir
                     ' dire 2 or 3 warns when the member is level (end y within 0.1), and dire 0 or
                     ' 1 warns when it is plumb (end x within 0.1). Both are warnings and do not
                     ' raise ErrHit.
@@ -278,7 +278,7 @@ Partial Public Class MainForm
                         End If
                     End If
                 End If
-                If ldf > 0.01 Or Index > 0 Or LoadType > 0 Then
+                If ldf > 0.01 Or LoadNum > 0 Or nWeight > 0 Then
                     If j = 2 And LoadSet = 1 Then
                         StrTemp = "荷重条件3に指定された部材荷重は無視されます " _
                             & "( 部材 " & GetMembMark(Memb(i).dati1(0), Memb(i).dati1(1)) & " )"
@@ -300,15 +300,15 @@ Partial Public Class MainForm
             End If
         Next
 
-        SuppFlag = 0
+        nLoadCase = 0
         For i = 0 To 2
             LoadFlag(i, 2) = LoadFlag(i, 0) + LoadFlag(i, 1)
             If LoadFlag(i, 2) > 0 Then
-                SuppFlag += 1
+                nLoadCase += 1
             End If
         Next
         If DispCase < 0 Then
-            If SuppFlag = 0 Then
+            If nLoadCase = 0 Then
                 ShowMessage("荷重が指定されていません", IMG_ERROR)
                 ErrHit += 1
             End If
@@ -434,7 +434,7 @@ Partial Public Class MainForm
     ''' </summary>
     Private Function PrintControl(ByVal g As Graphics) As Integer
         Dim Ret As Integer, j As Integer, nextitem As Integer
-        Dim nDali As Integer
+        Dim nResult As Integer
 
         Ret = 0
         cur_x = origin_x
@@ -445,10 +445,10 @@ Partial Public Class MainForm
         End If
         PrintPageNum(g, pr_page_count)
         Do
-            nDali = PrintData(g, pr_cur_contents)
+            nResult = PrintData(g, pr_cur_contents)
             ' Any result other than 1 ends the page without advancing pr_cur_contents, so the next
             ' page resumes the same item.
-            If nDali <> 1 Then
+            If nResult <> 1 Then
                 Exit Do
             End If
 
@@ -506,18 +506,17 @@ Partial Public Class MainForm
     End Sub
     Private Sub PutUserData()
         Dim RegKey As Microsoft.Win32.RegistryKey
-        Dim Files As Integer
+        Dim nWindow As Integer
         Try
             ' If the key is missing, OpenSubKey returns Nothing; the exception is swallowed and
             ' nothing is saved.
             RegKey = Registry.CurrentUser.OpenSubKey(KEY_START, True)
             RegKey.SetValue("DarkMode", dark_mode)
-            ' Files is reused here for the maximized flag written as "Window".
-            Files = 0
+            nWindow = 0
             If Me.WindowState = FormWindowState.Maximized Then
-                Files = 1
+                nWindow = 1
             End If
-            RegKey.SetValue("Window", Files)
+            RegKey.SetValue("Window", nWindow)
             RegKey.SetValue("Files", 1)
             RegKey.Close()
         Catch ex As Exception
@@ -545,25 +544,25 @@ Partial Public Class MainForm
         End Select
     End Sub
     Private Sub SetRecentMenu(index As Integer, item1 As String, item2 As String)
-        Dim srt As String
-        srt = item1 & " (" & item2 & ")"
+        Dim caption As String
+        caption = item1 & " (" & item2 & ")"
         ' An index outside 0 to 4 is ignored.
         Select Case index
             Case 0
                 mnuRecent0.Visible = True
-                mnuRecent0.Text = srt
+                mnuRecent0.Text = caption
             Case 1
                 mnuRecent1.Visible = True
-                mnuRecent1.Text = srt
+                mnuRecent1.Text = caption
             Case 2
                 mnuRecent2.Visible = True
-                mnuRecent2.Text = srt
+                mnuRecent2.Text = caption
             Case 3
                 mnuRecent3.Visible = True
-                mnuRecent3.Text = srt
+                mnuRecent3.Text = caption
             Case 4
                 mnuRecent4.Visible = True
-                mnuRecent4.Text = srt
+                mnuRecent4.Text = caption
         End Select
     End Sub
 
@@ -708,9 +707,9 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub lnkNodeMove_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkNodeMove.LinkClicked
-        Dim MoveData As frmMoveNode, danx, danY As Double, nx, ny As Integer, qd As frmQueryDlg
+        Dim MoveData As frmMoveNode, moveX, moveY As Double, nx, ny As Integer, qd As frmQueryDlg
         Dim bak_outline() As Double
-        Dim bQuery As Boolean = False
+        Dim bUndo As Boolean = False
 
         If GetNodeSelect() <= 0 Then
             Exit Sub
@@ -721,8 +720,8 @@ Partial Public Class MainForm
             MoveData.Dispose()
             Exit Sub
         End If
-        danx = MoveData.MoveX
-        danY = MoveData.MoveY
+        moveX = MoveData.MoveX
+        moveY = MoveData.MoveY
         ' Trial positions go into datf1(2..3) for every node, with unmoved nodes copying their
         ' current place, so the overlap test compares final positions.
         For nx = 0 To nNode
@@ -730,8 +729,8 @@ Partial Public Class MainForm
                 Node(nx).datf1(2 + ny) = Node(nx).datf1(ny)
             Next
             If Node(nx).dati2(4) = 1 Then
-                Node(nx).datf1(2) += danx
-                Node(nx).datf1(3) += danY
+                Node(nx).datf1(2) += moveX
+                Node(nx).datf1(3) += moveY
             End If
         Next
         '移動した節点と他の節点が重なった場合
@@ -766,23 +765,23 @@ Partial Public Class MainForm
         Call ClearCanvas()
         picCanvas.Refresh()
 
-        bQuery = False
+        bUndo = False
         ' Once chkNoQuery has been ticked, later moves are kept without asking.
         If bNoQuery = False Then
             qd = New frmQueryDlg()
             If qd.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 '移動を元に戻す
-                bQuery = True
+                bUndo = True
             End If
             bNoQuery = qd.chkNoQuery.Checked
             qd.Dispose()
         End If
-        If bQuery Then
+        If bUndo Then
             ' Undo subtracts the offset from the moved nodes, and the selection is kept.
             For nx = 0 To nNode
                 If Node(nx).dati2(4) = 1 Then
-                    Node(nx).datf1(0) -= danx
-                    Node(nx).datf1(1) -= danY
+                    Node(nx).datf1(0) -= moveX
+                    Node(nx).datf1(1) -= moveY
                 End If
             Next
             For nx = 0 To 3

@@ -14,7 +14,7 @@ Partial Public Class MainForm
 
 	Private Function DataToXml(ByVal aPath As String) As Integer
 		Dim LoadExist(2) As Integer
-		Dim Kana As Double
+		Dim LoadSum As Double
 		Dim RetStr, WrkStr, WrkStr2 As String
 		Dim EnableCount As Integer
 		Dim I, J, K As Integer
@@ -51,16 +51,16 @@ Partial Public Class MainForm
                     If Memb(I).dati1(5 + J) > 0 Then
                         LoadExist(J) = 1
                     Else
-                        Kana = 0
+                        LoadSum = 0
                         For K = 0 To 6
-                            Kana = Kana + Math.Abs(Memb(I).datf2(J, K))
+                            LoadSum = LoadSum + Math.Abs(Memb(I).datf2(J, K))
                         Next
-                        ' Adding 0.1 pushes Kana past the 0.01 threshold. A member with
+                        ' Adding 0.1 pushes LoadSum past the 0.01 threshold. A member with
                         ' self-weight therefore always marks WeightCase as loaded.
                         If Memb(I).datf1(7) > 0.01 And J = WeightCase Then
-                            Kana = Kana + 0.1
+                            LoadSum = LoadSum + 0.1
                         End If
-                        If Kana > 0.01 Then
+                        If LoadSum > 0.01 Then
                             LoadExist(J) = 1
                         End If
                     End If
@@ -106,27 +106,27 @@ Partial Public Class MainForm
 			End If
 		Next I
 
-		Dim PrnFile As IO.FileStream = Nothing
+		Dim XmlFile As IO.FileStream = Nothing
 		Try
-			Dim sWriteer As IO.StreamWriter
-			Dim PrtPath As String
+			Dim sWriter As IO.StreamWriter
+			Dim XmlPath As String
 
-			PrtPath = aPath
+			XmlPath = aPath
 			' An empty path falls back to CurPath.
-			If PrtPath = "" Then
-				PrtPath = CurPath
+			If XmlPath = "" Then
+				XmlPath = CurPath
 			End If
 
 			' File.OpenWrite does not truncate an existing file. Deleting it first keeps a longer
 			' old file from leaving stale bytes after the new XML.
-			If IO.File.Exists(PrtPath) Then
-				IO.File.Delete(PrtPath)
+			If IO.File.Exists(XmlPath) Then
+				IO.File.Delete(XmlPath)
 			End If
 
-			PrnFile = IO.File.OpenWrite(PrtPath)
+			XmlFile = IO.File.OpenWrite(XmlPath)
 			' Encoding.UTF8 writes a byte order mark, which matches the UTF-8 encoding declared in
 			' the header.
-			sWriteer = New IO.StreamWriter(PrnFile, Encoding.UTF8)
+			sWriter = New IO.StreamWriter(XmlFile, Encoding.UTF8)
 
             RetStr = "<?xml version='1.0' encoding='UTF-8'?>"
 
@@ -290,27 +290,27 @@ Partial Public Class MainForm
                     If Memb(I).dati1(5 + J) > 0 Then
                         TagMember = TagMember & PutElement(LoadName(J), CStr(Memb(I).dati1(5 + J)), "", 0)
                     End If
-                    Dim KanaRes As Double = 0
-                    Dim KanaDat As Double = 0
+                    Dim ResSum As Double = 0
+                    Dim DatSum As Double = 0
                     For K = 0 To 6
-                        KanaRes = KanaRes + Math.Abs(Memb(I).resf(J, 7 + K))
-                        KanaDat = KanaDat + Math.Abs(Memb(I).datf2(J, K))
+                        ResSum = ResSum + Math.Abs(Memb(I).resf(J, 7 + K))
+                        DatSum = DatSum + Math.Abs(Memb(I).datf2(J, K))
                     Next
 
                     ' Member case blocks depend only on sums above 0.1, not on LoadExist or
                     ' LoadSet. A member can therefore write a case that the node pass left out of
                     ' LoadCaseCount.
-                    If KanaRes > 0.1 Or KanaDat > 0.1 Then
+                    If ResSum > 0.1 Or DatSum > 0.1 Then
                         WrkAttr = MakeAttr("ID", J + 1)
                         TagMember = TagMember & PutTagOpen(tagLoadCase, WrkAttr)
-                        If KanaRes > 0.1 Then
+                        If ResSum > 0.1 Then
                             For K = 0 To 6
                                 If Math.Abs(Memb(I).resf(J, 7 + K)) > 0.01 Then
                                     TagMember = TagMember & PutElement(LoadT1(K), Memb(I).resf(J, 7 + K).ToString("F2"), "", 0)
                                 End If
                             Next
                         End If
-                        If KanaDat > 0.1 Then
+                        If DatSum > 0.1 Then
                             For K = 0 To 6
                                 If Math.Abs(Memb(I).datf2(J, K)) > 0.01 Then
                                     TagMember = TagMember & PutElement(LoadT2(K), Memb(I).datf2(J, K).ToString("F2"), "", 0)
@@ -330,13 +330,13 @@ Partial Public Class MainForm
             '材料データの書き出し
             Dim SectionStr As String
             SectionStr = ""
-            Dim Tage(4) As String
-            'UPGRADE_WARNING: 配列 Tage の下限は vbOptionBase の設定に左右されます。 詳細については、'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"' をクリックしてください。
-            Tage(0) = "E"
-            Tage(1) = "nu"
-            Tage(2) = "A"
-            Tage(3) = "As"
-            Tage(4) = "I"
+            Dim MatTag(4) As String
+            'UPGRADE_WARNING: 配列 MatTag の下限は vbOptionBase の設定に左右されます。 詳細については、'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"' をクリックしてください。
+            MatTag(0) = "E"
+            MatTag(1) = "nu"
+            MatTag(2) = "A"
+            MatTag(3) = "As"
+            MatTag(4) = "I"
 
             ' nMatList of -1 means an empty list. Both the section entries and SectionList are
             ' then omitted.
@@ -346,7 +346,7 @@ Partial Public Class MainForm
                     SectionStr = SectionStr & PutElement("Name", MatList(I).name, "", 0)
 
                     For J = 0 To 4
-                        SectionStr = SectionStr & PutElement(Tage(J), CStr(MatList(I).datf(J)), "", 0)
+                        SectionStr = SectionStr & PutElement(MatTag(J), CStr(MatList(I).datf(J)), "", 0)
                     Next
 
                     SectionStr = SectionStr & PutTagClose(tagMatList)
@@ -405,16 +405,16 @@ Partial Public Class MainForm
 
             ' The whole document is built in memory and written in one call. The parts must be
             ' joined in this order to give header, nodes, members, sections and then loads.
-            sWriteer.WriteLine(RetStr & TagMember & SectionStr & LoadStr)
-            sWriteer.Flush()
-            sWriteer.Close()
-            PrnFile.Close()
+            sWriter.WriteLine(RetStr & TagMember & SectionStr & LoadStr)
+            sWriter.Flush()
+            sWriter.Close()
+            XmlFile.Close()
 
             ' The function returns 1 on success and 0 on any exception, after closing the file and
             ' showing the error message.
             DataToXml = 1
         Catch ex As Exception
-            If PrnFile IsNot Nothing Then PrnFile.Close()
+            If XmlFile IsNot Nothing Then XmlFile.Close()
             ShowError("ファイルの書き出しに失敗しました")
             DataToXml = 0
 

@@ -226,16 +226,16 @@ Partial Public Class MainForm
 			picCanvas.Refresh()
 			' Cancel in the query dialog rolls the split back. Once chkNoQuery has been ticked,
 			' the dialog is skipped and splits are always kept.
-			Dim bInsert As Boolean = False
+			Dim bUndo As Boolean = False
 			If bNoQuery = False Then
 				Dim dlg1 As New frmQueryDlg()
 				If dlg1.ShowDialog = DialogResult.Cancel Then
-					bInsert = True
+					bUndo = True
 				End If
 				bNoQuery = dlg1.chkNoQuery.Checked
 				dlg1.Dispose()
 			End If
-			If bInsert Then
+			If bUndo Then
 				' The rollback relies on the new node and the new member being the last entries in
 				' their arrays.
 				nNode = nNode - 1

@@ -215,17 +215,17 @@ Partial Public Class MainForm
         ' When every list is in use, nothing is removed and DataChanged is left untouched.
         If num = 0 Then Exit Sub
 
-        Dim tmpName() As OneLoad = Nothing
+        Dim tmpLoad() As OneLoad = Nothing
         ' num is reused here as the last index of the kept lists. If every list is unused, it
         ' stays -1 and nLoadList becomes -1, meaning an empty list.
         num = -1
         For i = 0 To nLoadList
             If nLoad(i) > 0 Then '使われている
                 num += 1
-                ReDim Preserve tmpName(num)
-                ReDim tmpName(num).dati1(2, 1)
-                ReDim tmpName(num).datf1(2, 4)
-                tmpName(num) = LoadList(i)
+                ReDim Preserve tmpLoad(num)
+                ReDim tmpLoad(num).dati1(2, 1)
+                ReDim tmpLoad(num).datf1(2, 4)
+                tmpLoad(num) = LoadList(i)
             End If
         Next i
         ' Kept lists are packed to the front in their original order. Their num values are not
@@ -233,7 +233,7 @@ Partial Public Class MainForm
         ' LoadList but fall outside nLoadList.
         For i = 0 To num
             InitLoadData(i)
-            LoadList(i) = tmpName(i)
+            LoadList(i) = tmpLoad(i)
         Next i
         nLoadList = num
         DataChanged += 1

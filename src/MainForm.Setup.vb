@@ -456,7 +456,7 @@ Partial Public Class MainForm
         '引数１：描画するグラフィック
 
         Dim strVal As String
-        Dim i, j, dx, dy, ae, ah As Integer
+        Dim i, j, dx, dy, xe, ye As Integer
         Dim aColor As New SolidBrush(elem_color)
         Dim aFont As New Font(USE_FONT, 8)
         Dim aFont2 As New Font("MS UI Gothic", 10)
@@ -499,21 +499,21 @@ Partial Public Class MainForm
             End If
         ElseIf Node(n).dati1(1) = 3 Then 'ローラー
             dy = Node(n).dati2(1) + 5
-            ah = dy + 5
+            ye = dy + 5
             dx = Node(n).dati2(0) - 5
-            ae = dx + 10
-            g.DrawLine(aPen, dx, dy, ae, dy)
+            xe = dx + 10
+            g.DrawLine(aPen, dx, dy, xe, dy)
             ' Six ticks 2 px apart span x-5 to x+5.
             For i = 0 To 5
-                g.DrawLine(aPen, dx, dy, dx, ah)
+                g.DrawLine(aPen, dx, dy, dx, ye)
                 dx = dx + 2
             Next
         ElseIf Node(n).dati1(1) = 4 Then 'ローラー
             dy = Node(n).dati2(1) + 5
             dx = Node(n).dati2(0) - 5
-            ae = dx + 10
+            xe = dx + 10
             For i = 0 To 2
-                g.DrawLine(aPen, dx, dy, ae, dy)
+                g.DrawLine(aPen, dx, dy, xe, dy)
                 dy = dy + 3
             Next
         End If
@@ -521,13 +521,13 @@ Partial Public Class MainForm
 
         If ViewMode = 0 Then '入力モード
             If chkNodePos.Checked Then
-                Dim z3(1) As String
-                z3(0) = "X : "
-                z3(1) = "Y : "
+                Dim axisLabel(1) As String
+                axisLabel(0) = "X : "
+                axisLabel(1) = "Y : "
                 dx = Node(n).dati2(0) + 8
                 dy = Node(n).dati2(1) + 5
                 For j = 0 To 1
-                    strVal = z3(j) & Node(n).datf1(j).ToString("F1")
+                    strVal = axisLabel(j) & Node(n).datf1(j).ToString("F1")
                     g.DrawString(strVal, aFont, Brushes.Gray, CSng(dx), CSng(dy))
                     dy = dy + hf
                 Next
@@ -545,14 +545,14 @@ Partial Public Class MainForm
                 If Math.Abs(Node(n).datf2(nLoad, 0)) > 0.1 Then
                     dx = Node(n).dati2(0) - 5
                     dy = Node(n).dati2(1)
-                    ae = Node(n).dati2(0) - 30
-                    ah = dy
+                    xe = Node(n).dati2(0) - 30
+                    ye = dy
                     ' The sign only swaps the arrow endpoints. The label always shows the
                     ' magnitude.
                     If Node(n).datf2(nLoad, 0) > 0.1 Then
-                        DrawArrow(g, aPen, aColor, ae, ah, dx, dy, 2)
+                        DrawArrow(g, aPen, aColor, xe, ye, dx, dy, 2)
                     Else
-                        DrawArrow(g, aPen, aColor, dx, dy, ae, ah, 2)
+                        DrawArrow(g, aPen, aColor, dx, dy, xe, ye, 2)
                     End If
                     g.DrawString(FloatToStr(Math.Abs(Node(n).datf2(nLoad, 0)), 0), aFont, aText, CSng(Node(n).dati2(0) - 30), CSng(Node(n).dati2(1) - 5 - 2 * hf1))
                 End If
@@ -560,12 +560,12 @@ Partial Public Class MainForm
                 If Math.Abs(Node(n).datf2(nLoad, 1)) > 0.1 Then
                     dx = Node(n).dati2(0)
                     dy = Node(n).dati2(1) - 5
-                    ae = dx
-                    ah = Node(n).dati2(1) - 30
+                    xe = dx
+                    ye = Node(n).dati2(1) - 30
                     If Node(n).datf2(nLoad, 1) > 0.1 Then
-                        DrawArrow(g, aPen, aColor, dx, dy, ae, ah, 2)
+                        DrawArrow(g, aPen, aColor, dx, dy, xe, ye, 2)
                     Else
-                        DrawArrow(g, aPen, aColor, ae, ah, dx, dy, 2)
+                        DrawArrow(g, aPen, aColor, xe, ye, dx, dy, 2)
                     End If
                     g.DrawString(FloatToStr(Math.Abs(Node(n).datf2(nLoad, 1)), 0), aFont, aText, CSng(Node(n).dati2(0) + 5), CSng(Node(n).dati2(1) - 20 - hf1))
                 End If
@@ -607,12 +607,12 @@ Partial Public Class MainForm
                     ' magnitude exceeds 0.01.
                     dx = Node(n).dati2(0) - 5
                     dy = Node(n).dati2(1)
-                    ae = Node(n).dati2(0) - 30
-                    ah = dy
+                    xe = Node(n).dati2(0) - 30
+                    ye = dy
                     If Node(n).datf1(5) > 0.01 Then
-                        DrawArrow(g, aPen, aColor, ae, ah, dx, dy, 2)
+                        DrawArrow(g, aPen, aColor, xe, ye, dx, dy, 2)
                     Else
-                        DrawArrow(g, aPen, aColor, dx, dy, ae, ah, 2)
+                        DrawArrow(g, aPen, aColor, dx, dy, xe, ye, 2)
                     End If
                     g.DrawString(FloatToStr(Math.Abs(Node(n).datf1(5)), 0), aFont, aText, CSng(Node(n).dati2(0) - 30), CSng(Node(n).dati2(1) - 5 - 2 * hf1))
                 End If
@@ -620,12 +620,12 @@ Partial Public Class MainForm
                 If Node(n).dati1(3) > 0 And Math.Abs(Node(n).datf1(6)) > 0.01 Then
                     dx = Node(n).dati2(0)
                     dy = Node(n).dati2(1) - 5
-                    ae = dx
-                    ah = Node(n).dati2(1) - 30
+                    xe = dx
+                    ye = Node(n).dati2(1) - 30
                     If Node(n).datf1(6) > 0.01 Then
-                        DrawArrow(g, aPen, aColor, dx, dy, ae, ah, 2)
+                        DrawArrow(g, aPen, aColor, dx, dy, xe, ye, 2)
                     Else
-                        DrawArrow(g, aPen, aColor, ae, ah, dx, dy, 2)
+                        DrawArrow(g, aPen, aColor, xe, ye, dx, dy, 2)
                     End If
                     g.DrawString(FloatToStr(Math.Abs(Node(n).datf1(6)), 0), aFont, aText, CSng(Node(n).dati2(0) + 5), CSng(Node(n).dati2(1) - 20 - hf1))
                 End If

@@ -106,8 +106,8 @@ Module MainModule
 						   nSupBane As Integer, Optional nDisp As Integer = 0) As Integer
 		Dim stiffrtn = 0
 
-		StiffInput = GetWrkFile() + "Stiff1.Txt"
-		StiffOutput = GetWrkFile() + "Stiff2.Txt"
+		StiffInput = GetWorkDir() + "Stiff1.Txt"
+		StiffOutput = GetWorkDir() + "Stiff2.Txt"
 
 		' File.OpenWrite does not truncate an existing file, so the old input is deleted first;
 		' otherwise a shorter new file would keep stale trailing lines from the previous run.
@@ -1080,15 +1080,15 @@ Module MainModule
 	End Sub
 
 
-	Private Function GetWrkFile() As String
-		Dim tag As String
-		tag = System.IO.Path.GetTempPath()
+	Private Function GetWorkDir() As String
+		Dim dir As String
+		dir = System.IO.Path.GetTempPath()
 
-		If (Right(tag, 1) <> "\") Then
-			tag = tag + "\"
+		If (Right(dir, 1) <> "\") Then
+			dir = dir + "\"
 		End If
 
-		Return tag
+		Return dir
 	End Function
 
 	''' <summary>

@@ -304,7 +304,7 @@ Module PrintModule
                 s1 = s1 & "：" & UserName(nLoad)
             End If
             fnt1 = New Font(PR_GOTHIC, FONT_SIZE1)
-            Print_0(g, fnt1, 0, 0, s1, 0)
+            PrintText(g, fnt1, 0, 0, s1, 0)
             If s2 <> "" Then
                 ' The unit note starts after the heading text. Shift_JIS counts a full-width
                 ' character as 2 bytes, so the byte count plus 4 gives a width in half-width
@@ -312,7 +312,7 @@ Module PrintModule
                 ' point heading font.
                 n = System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(s1) + 4
                 fnt2 = New Font(PR_MINCHO, FONT_SIZE2)
-                Print_0(g, fnt2, CInt(n * 1.125 * chrx), 0, s2, 0)
+                PrintText(g, fnt2, CInt(n * 1.125 * chrx), 0, s2, 0)
             End If
             ' A figure (-1) is drawn from cur_y with its own 3 * chry top margin built into
             ' shape_height, so only tables move down past the heading.
@@ -445,8 +445,8 @@ Module PrintModule
         Dim fnt1 As System.Drawing.Font = New System.Drawing.Font(PR_MINCHO, FONT_SIZE2)
         Dim s1 As String
         s1 = "節点番号    X座標      Y座標    支点バネ"
-        Print_0(g, fnt1, 0, 0, s1, 0)
-        Print_0(g, fnt1, 50 * chrx, 0, s1, 0)
+        PrintText(g, fnt1, 0, 0, s1, 0)
+        PrintText(g, fnt1, 50 * chrx, 0, s1, 0)
         For i = pr_start_index To nNode ' 節点座標データ
             ' Two nodes share one row, so only even indices start a row and the odd node goes in
             ' the right column. The page break saves the even index, which keeps the same pairing
@@ -460,19 +460,19 @@ Module PrintModule
                     pr_start_index = i
                     Return 0
                 End If
-                Print_0(g, fnt1, 0, 0, AddSpace(Node(i).dati1(0), 5), 0) ' 節点番号
-                Print_0(g, fnt1, 8 * chrx, 0, AddSpace(Node(i).datf1(0).ToString("F1"), 9), 0) ' x
-                Print_0(g, fnt1, 19 * chrx, 0, AddSpace(Node(i).datf1(1).ToString("F1"), 9), 0) ' y
+                PrintText(g, fnt1, 0, 0, AddSpace(Node(i).dati1(0), 5), 0) ' 節点番号
+                PrintText(g, fnt1, 8 * chrx, 0, AddSpace(Node(i).datf1(0).ToString("F1"), 9), 0) ' x
+                PrintText(g, fnt1, 19 * chrx, 0, AddSpace(Node(i).datf1(1).ToString("F1"), 9), 0) ' y
                 s1 = "-  "
                 If Node(i).dati1(1) = 4 Then s1 = (10000000 * Node(i).datf1(4)).ToString("E3")
-                Print_0(g, fnt1, 30 * chrx, 0, AddSpace(s1, 11), 0) ' 、支点バネ N/mm
+                PrintText(g, fnt1, 30 * chrx, 0, AddSpace(s1, 11), 0) ' 、支点バネ N/mm
                 If i < nNode Then
-                    Print_0(g, fnt1, 50 * chrx, 0, AddSpace(Node(i + 1).dati1(0), 5), 0)
-                    Print_0(g, fnt1, 58 * chrx, 0, AddSpace(Node(i + 1).datf1(0).ToString("F1"), 9), 0)
-                    Print_0(g, fnt1, 69 * chrx, 0, AddSpace(Node(i + 1).datf1(1).ToString("F1"), 9), 0)
+                    PrintText(g, fnt1, 50 * chrx, 0, AddSpace(Node(i + 1).dati1(0), 5), 0)
+                    PrintText(g, fnt1, 58 * chrx, 0, AddSpace(Node(i + 1).datf1(0).ToString("F1"), 9), 0)
+                    PrintText(g, fnt1, 69 * chrx, 0, AddSpace(Node(i + 1).datf1(1).ToString("F1"), 9), 0)
                     s1 = "-  "
                     If Node(i + 1).dati1(1) = 4 Then s1 = (10000000 * Node(i + 1).datf1(4)).ToString("E3")
-                    Print_0(g, fnt1, 80 * chrx, 0, AddSpace(s1, 9), 0)
+                    PrintText(g, fnt1, 80 * chrx, 0, AddSpace(s1, 9), 0)
                 End If
             End If
         Next
@@ -487,8 +487,8 @@ Module PrintModule
         Dim fnt1 As System.Drawing.Font = New System.Drawing.Font(PR_MINCHO, FONT_SIZE2)
         Dim s1 As String
         s1 = "節点番号    X方向      Y方向"
-        Print_0(g, fnt1, 0, 0, s1, 0)
-        Print_0(g, fnt1, 35 * chrx, 0, s1, 0)
+        PrintText(g, fnt1, 0, 0, s1, 0)
+        PrintText(g, fnt1, 35 * chrx, 0, s1, 0)
         For i = pr_start_index To nNode
             ' Same pairing as PrintNodePos: the even index starts the row and is the point where a
             ' broken table resumes.
@@ -498,16 +498,16 @@ Module PrintModule
                     pr_start_index = i
                     Return 0
                 End If
-                Print_0(g, fnt1, 0, 0, AddSpace(Node(i).dati1(0), 5), 0) ' 節点番号
+                PrintText(g, fnt1, 0, 0, AddSpace(Node(i).dati1(0), 5), 0) ' 節点番号
                 For j = 0 To 1
                     s1 = GetNodeDisp(i, j, nLoad)
-                    Print_0(g, fnt1, (8 + 11 * j) * chrx, 0, s1, 0)
+                    PrintText(g, fnt1, (8 + 11 * j) * chrx, 0, s1, 0)
                 Next
                 If i < nNode Then
-                    Print_0(g, fnt1, 35 * chrx, 0, AddSpace(Node(i + 1).dati1(0), 5), 0)
+                    PrintText(g, fnt1, 35 * chrx, 0, AddSpace(Node(i + 1).dati1(0), 5), 0)
                     For j = 0 To 1
                         s1 = GetNodeDisp(i + 1, j, nLoad)
-                        Print_0(g, fnt1, (43 + 11 * j) * chrx, 0, s1, 0)
+                        PrintText(g, fnt1, (43 + 11 * j) * chrx, 0, s1, 0)
                     Next
                 End If
             End If
@@ -552,7 +552,7 @@ Module PrintModule
         Dim fnt1 As System.Drawing.Font = New System.Drawing.Font(PR_MINCHO, FONT_SIZE2)
         Dim j As Integer
         s = "始端 - 終端     E         ν        A          As        I               識別名            自重"
-        Print_0(g, fnt1, 0, 0, s, 0)
+        PrintText(g, fnt1, 0, 0, s, 0)
         For i = pr_start_index To nMemb
             cur_y += line_h
             If cur_y > output_height Then
@@ -562,24 +562,24 @@ Module PrintModule
             ' 始端、終端
             s = AddSpace(Memb(i).dati1(0), 4)
             s = s & " -" & AddSpace(Memb(i).dati1(1), 4)
-            Print_0(g, fnt1, 0, 0, s, 0)
-            Print_0(g, fnt1, 13 * chrx, 0, AddSpace(Memb(i).datf1(0).ToString("#######0"), 8), 0)
+            PrintText(g, fnt1, 0, 0, s, 0)
+            PrintText(g, fnt1, 13 * chrx, 0, AddSpace(Memb(i).datf1(0).ToString("#######0"), 8), 0)
             ' ν is left blank when it is 0.1 or less.
             If Memb(i).datf1(1) > 0.1 Then _
-            Print_0(g, fnt1, 26 * chrx, 0, Memb(i).datf1(1).ToString("0.00"), 0)
-            Print_0(g, fnt1, 32 * chrx, 0, AddSpace(FloatToStr(Memb(i).datf1(2), 2), 8), 0)
-            Print_0(g, fnt1, 43 * chrx, 0, AddSpace(FloatToStr(Memb(i).datf1(3), 2), 8), 0)
-            Print_0(g, fnt1, 54 * chrx, 0, AddSpace(FloatToStr(Memb(i).datf1(4), 2), 8), 0)
+            PrintText(g, fnt1, 26 * chrx, 0, Memb(i).datf1(1).ToString("0.00"), 0)
+            PrintText(g, fnt1, 32 * chrx, 0, AddSpace(FloatToStr(Memb(i).datf1(2), 2), 8), 0)
+            PrintText(g, fnt1, 43 * chrx, 0, AddSpace(FloatToStr(Memb(i).datf1(3), 2), 8), 0)
+            PrintText(g, fnt1, 54 * chrx, 0, AddSpace(FloatToStr(Memb(i).datf1(4), 2), 8), 0)
             ' -1 means no material entry matches, and the name column is then left empty.
             j = GetMatIndex(Memb(i).dati1(4))
             If j > -1 Then
-                Print_0(g, fnt1, 74 * chrx, 0, MatList(j).name, 0)
+                PrintText(g, fnt1, 74 * chrx, 0, MatList(j).name, 0)
             End If
             s = "-"
             If Memb(i).datf1(7) > 0.01 Then
                 s = Memb(i).datf1(7).ToString("F2")
             End If
-            Print_0(g, fnt1, 94 * chrx, 0, s, 0)
+            PrintText(g, fnt1, 94 * chrx, 0, s, 0)
         Next
         cur_y += 3 * chry
         pr_start_index = 0
@@ -590,7 +590,7 @@ Module PrintModule
         Dim s As String
         Dim fnt1 As System.Drawing.Font = New System.Drawing.Font(PR_MINCHO, FONT_SIZE2)
         s = "始端-終端     始端のバネ常数      終端のバネ常数"
-        Print_0(g, fnt1, 0, 0, s, 0)
+        PrintText(g, fnt1, 0, 0, s, 0)
         ' The loop stops at pr_bane_index from SetPrnContents. When that is -1 no rows print, only
         ' the column header.
         For i = pr_start_index To pr_bane_index
@@ -603,15 +603,15 @@ Module PrintModule
                 ' 始端、終端
                 s = AddSpace(Memb(i).dati1(0), 4)
                 s = s & " -" & AddSpace(Memb(i).dati1(1), 4)
-                Print_0(g, fnt1, 0, 0, s, 0)
+                PrintText(g, fnt1, 0, 0, s, 0)
                 s = "-"
                 ' Only an end with value 2 shows a constant; the other end shows "-". The stored
                 ' value is multiplied by 1000000 for printing.
                 If Memb(i).dati1(2) = 2 Then s = (Memb(i).datf1(5) * 1000000).ToString("E3")
-                Print_0(g, fnt1, 15 * chrx, 0, s, 0)
+                PrintText(g, fnt1, 15 * chrx, 0, s, 0)
                 s = "-"
                 If Memb(i).dati1(3) = 2 Then s = (Memb(i).datf1(6) * 1000000).ToString("E3")
-                Print_0(g, fnt1, 36 * chrx, 0, s, 0)
+                PrintText(g, fnt1, 36 * chrx, 0, s, 0)
             End If
         Next
         cur_y += 3 * chry
@@ -625,7 +625,7 @@ Module PrintModule
         Dim s As String
         Dim fnt1 As System.Drawing.Font = New System.Drawing.Font(PR_MINCHO, FONT_SIZE2)
         s = "始端 - 終端       Ci         Cj         M0         Qi         Qj         Ni         Nj"
-        Print_0(g, fnt1, 0, 0, s, 0)
+        PrintText(g, fnt1, 0, 0, s, 0)
         ' The loop stops at pr_cmq_index(nLoad), the last member SetPrnContents found with load
         ' terms. Members are skipped here by the same 0.01 test on the sum of the seven absolute
         ' values, so the rows printed match the count in PrnContents(16 + nLoad).
@@ -643,10 +643,10 @@ Module PrintModule
                 ' 始端、終端
                 s = AddSpace(Memb(i).dati1(0), 4)
                 s = s & " -" & AddSpace(Memb(i).dati1(1), 4)
-                Print_0(g, fnt1, 0, 0, s, 0)
+                PrintText(g, fnt1, 0, 0, s, 0)
                 For k = 0 To 6
                     s = AddSpace(Memb(i).datf2(nLoad, k).ToString("F2"), 11)
-                    Print_0(g, fnt1, 11 * (k + 1) * chrx, 0, s, 0)
+                    PrintText(g, fnt1, 11 * (k + 1) * chrx, 0, s, 0)
                 Next
             End If
         Next
@@ -660,7 +660,7 @@ Module PrintModule
         Dim s As String
         Dim fnt1 As System.Drawing.Font = New System.Drawing.Font(PR_MINCHO, FONT_SIZE2)
         s = "始端 - 終端        Mi         Mc         Mj        Qi         Qj         Ni         Nj"
-        Print_0(g, fnt1, 0, 0, s, 0)
+        PrintText(g, fnt1, 0, 0, s, 0)
         For i = pr_start_index To nMemb
             cur_y += line_h
             If cur_y > output_height Then
@@ -670,12 +670,12 @@ Module PrintModule
             ' 始端、終端
             s = AddSpace(Memb(i).dati1(0), 4)
             s = s & " -" & AddSpace(Memb(i).dati1(1), 4)
-            Print_0(g, fnt1, 0, 0, s, 0)
+            PrintText(g, fnt1, 0, 0, s, 0)
             ' resf(nLoad, 0 to 6) holds Mi, Mc, Mj, Qi, Qj, Ni, Nj in that order, matching the
             ' column header and the indices used by PrintMembData.
             For k = 0 To 6
                 s = AddSpace(ResultVal(Memb(i).resf(nLoad, k)), 11)
-                Print_0(g, fnt1, 11 * (k + 1) * chrx, 0, s, 0)
+                PrintText(g, fnt1, 11 * (k + 1) * chrx, 0, s, 0)
             Next
         Next
         cur_y += 3 * chry
@@ -894,7 +894,7 @@ Module PrintModule
         Dim y As Integer
         Dim xa As Integer
         Dim ya As Integer, as1 As String
-        Dim deg As Double = 0
+        Dim th As Double = 0
         Dim b As SolidBrush
         b = New SolidBrush(System.Drawing.Color.Black)
 
@@ -916,28 +916,28 @@ Module PrintModule
         Else
             If x1 = x2 Then ' 垂直
                 If y1 > y2 Then ' 上向き
-                    deg = -System.Math.PI / 2
+                    th = -System.Math.PI / 2
                 Else
-                    deg = System.Math.PI / 2
+                    th = System.Math.PI / 2
                 End If
             Else
                 ' With x1 < x2, Atan stays between -90 and 90 degrees, so the rotated text never
                 ' reads upside down.
-                deg = System.Math.Atan((y2 - y1) / (x2 - x1)) '角度 ラジアン
+                th = System.Math.Atan((y2 - y1) / (x2 - x1)) '角度 ラジアン
             End If
             If s1 <> "" Then
-                xa = x1 + r * System.Math.Cos(deg) : ya = y1 + r * System.Math.Sin(deg)
-                PrintRotateStr(g, f, h, deg, xa, ya, s1)
+                xa = x1 + r * System.Math.Cos(th) : ya = y1 + r * System.Math.Sin(th)
+                PrintRotateStr(g, f, h, th, xa, ya, s1)
             End If ' 始端
             If s2 <> "" Then
                 ' s2 is pulled back by its estimated width plus r, so it ends r short of the node.
-                xa = x2 - (w * s2.Length + r) * System.Math.Cos(deg) : ya = y2 - (w * s2.Length + r) * System.Math.Sin(deg)
-                PrintRotateStr(g, f, h, deg, xa, ya, s2)
+                xa = x2 - (w * s2.Length + r) * System.Math.Cos(th) : ya = y2 - (w * s2.Length + r) * System.Math.Sin(th)
+                PrintRotateStr(g, f, h, th, xa, ya, s2)
             End If ' 終端
             If s3 <> "" Then
                 ' s3 is centered on the midpoint along the member direction.
-                xa = x - w * (s3.Length \ 2) * System.Math.Cos(deg) : ya = y - w * (s3.Length \ 2) * System.Math.Sin(deg)
-                PrintRotateStr(g, f, h, deg, xa, ya, s3)
+                xa = x - w * (s3.Length \ 2) * System.Math.Cos(th) : ya = y - w * (s3.Length \ 2) * System.Math.Sin(th)
+                PrintRotateStr(g, f, h, th, xa, ya, s3)
             End If
         End If
         f.Dispose() : b.Dispose()
@@ -1051,10 +1051,10 @@ Module PrintModule
         Dim b As Double
         Dim c As Double
         Dim L As Double
-        Dim A1 As Integer
-        Dim A2 As Integer
+        Dim xp As Integer
+        Dim yp As Integer
         Dim S As Double
-        Dim deg As Double
+        Dim th As Double
         Dim p As Double
         Dim q As Double
         Dim x As Double
@@ -1070,9 +1070,9 @@ Module PrintModule
 
         ' Page y points down, so the angle uses y1 - y2. The page direction along the member is
         ' (p, -q), and the offset square to it is (-q, -p).
-        deg = System.Math.Atan2(y1 - y2, x2 - x1) ' 角度を求める
-        p = System.Math.Cos(deg)
-        q = System.Math.Sin(deg)
+        th = System.Math.Atan2(y1 - y2, x2 - x1) ' 角度を求める
+        p = System.Math.Cos(th)
+        q = System.Math.Sin(th)
         ' The curve is drawn in steps of L / 10, and the last segment always ends at the end
         ' ordinate (x5, y5).
         S = L / 10
@@ -1080,10 +1080,10 @@ Module PrintModule
         Do
             x = x + S
             If x > L Then Exit Do
-            A1 = x1 + x * p - e * (a * x * x + b * x + c) * q
-            A2 = y1 - x * q - e * (a * x * x + b * x + c) * p
-            g.DrawLine(sp, x0, y0, A1, A2)
-            x0 = A1 : y0 = A2
+            xp = x1 + x * p - e * (a * x * x + b * x + c) * q
+            yp = y1 - x * q - e * (a * x * x + b * x + c) * p
+            g.DrawLine(sp, x0, y0, xp, yp)
+            x0 = xp : y0 = yp
         Loop
         '-------------------------------------------------
         g.DrawLine(sp, x0, y0, x5, y5)
@@ -1158,7 +1158,7 @@ Module PrintModule
         sp.Dispose()
     End Sub
     ' x, y : 印刷開始位置  s : 文字列  deg : 文字列の回転角度 度
-    Private Sub Print_0(ByRef g As System.Drawing.Graphics, ByVal f As Font, ByVal x As Single, ByVal y As Single, ByVal s As String, Optional ByVal deg As Integer = 0)
+    Private Sub PrintText(ByRef g As System.Drawing.Graphics, ByVal f As Font, ByVal x As Single, ByVal y As Single, ByVal s As String, Optional ByVal deg As Integer = 0)
         ' x and y are offsets from cur_x and cur_y, so callers move down the page by changing
         ' cur_y.
         If deg = 0 Then
@@ -1175,7 +1175,7 @@ Module PrintModule
     ''' <summary>
     ''' y counts lines of line_h and x1 counts columns of chrx, both measured from cur_x and cur_y.
     ''' </summary>
-    Private Sub Print_1(ByRef g As System.Drawing.Graphics, ByVal fnt As Font, ByVal y As Single, ByVal x1 As Single, ByVal buf As String)
+    Private Sub PrintCell(ByRef g As System.Drawing.Graphics, ByVal fnt As Font, ByVal y As Single, ByVal x1 As Single, ByVal buf As String)
         ' 行位置 数値位置 に指定された  変数 文字列を印刷 加える追加文字列  
         g.DrawString(buf, fnt, Brushes.Black, cur_x + x1 * chrx, cur_y + y * line_h)
     End Sub
@@ -1204,9 +1204,9 @@ Module PrintModule
         ' here instead.
         cur_y += 2 * chry
         For i = pr_start_index To nLoadList ' 番号を追加した 荷重リストの名前 文字列
-            Print_1(g, fnt1, 0, 0, "* 名称 : " & LoadList(i).name)
+            PrintCell(g, fnt1, 0, 0, "* 名称 : " & LoadList(i).name)
             cur_y += line_h
-            Print_0(g, fnt1, 2 * chrx, 0, "荷重の作用方向 : " & LoadDir(LoadList(i).dir), 0)
+            PrintText(g, fnt1, 2 * chrx, 0, "荷重の作用方向 : " & LoadDir(LoadList(i).dir), 0)
             s = ""
             If System.Math.Abs(LoadList(i).wload) > 0.01 Then
                 s = "等分布荷重 : " & FloatToStr(LoadList(i).wload, 0) & " kN/m"
@@ -1217,19 +1217,19 @@ Module PrintModule
             End If
             If s <> "" Then
                 cur_y += line_h
-                Print_0(g, fnt1, 2 * chrx, 0, s, 0)
+                PrintText(g, fnt1, 2 * chrx, 0, s, 0)
             End If
             s = "荷重形による指定"
             ' dati1(j, 0) is the shape type of up to three load shapes, and all zero means none
             ' was given.
             If LoadList(i).dati1(0, 0) + LoadList(i).dati1(1, 0) + LoadList(i).dati1(2, 0) = 0 Then
                 cur_y += line_h
-                Print_0(g, fnt1, 2 * chrx, 0, s & " : なし", 0)
+                PrintText(g, fnt1, 2 * chrx, 0, s & " : なし", 0)
                 cur_y += 2 * line_h
             Else
                 ' 両側 が 対象の荷重
                 cur_y += line_h
-                Print_0(g, fnt1, 2 * chrx, 0, s & " ( A・B・C・D : m, P・P1・P2 : kN, w : kN/m2 )", 0)
+                PrintText(g, fnt1, 2 * chrx, 0, s & " ( A・B・C・D : m, P・P1・P2 : kN, w : kN/m2 )", 0)
                 x = 10 * chrx
                 For j = 0 To 2
                     If LoadList(i).dati1(j, 0) <> 0 Then
@@ -1259,8 +1259,8 @@ Module PrintModule
         Return 1
     End Function
     ' parf(j) は j ＝ 1 始まり
-    Private Sub PrintLoadShape(ByRef g As System.Drawing.Graphics, ByVal nLoad As Integer, ByVal nBoth As Integer, ByVal parf() As Double, ByVal x As Single)
-        ' Sketches load shape nLoad 20 * chrx wide on a baseline 8 * chry down, adds dimension
+    Private Sub PrintLoadShape(ByRef g As System.Drawing.Graphics, ByVal nType As Integer, ByVal nBoth As Integer, ByVal parf() As Double, ByVal x As Single)
+        ' Sketches load shape nType 20 * chrx wide on a baseline 8 * chry down, adds dimension
         ' guides, then lists its values and the load factor beneath. The sketch proportions are
         ' fixed and do not follow the values.
         Dim fnt As System.Drawing.Font = New System.Drawing.Font(PR_MINCHO, FONT_SIZE2)
@@ -1274,14 +1274,14 @@ Module PrintModule
         W = 20 * chrx
         y = 8 * chry
         PrintLine(g, x, y, x + W, y, 0, 2)
-        Select Case nLoad ' parf(3) は　等間隔の集中荷重の時の幅　　分割数第1
+        Select Case nType ' parf(3) は　等間隔の集中荷重の時の幅　　分割数第1
             Case 1 ' 中央集中荷重
-                PrintArrow1(g, fnt, x + W / 2, y, "P", chrxg, chryg) ' On Terget
+                PrintShapeArrow(g, fnt, x + W / 2, y, "P", chrxg, chryg) ' On Terget
                 PrintGuide(g, fnt, 1, x, y, x + W / 2, y, "L/2", chrxg, chryg)
             Case 2 ' CLWx2分割
                 a = W / 3 ' 間隔
-                PrintArrow1(g, fnt, x + a, y, "", chrxg, chryg)
-                PrintArrow1(g, fnt, x + a + a, y, "P", chrxg, chryg)
+                PrintShapeArrow(g, fnt, x + a, y, "", chrxg, chryg)
+                PrintShapeArrow(g, fnt, x + a + a, y, "P", chrxg, chryg)
                 PrintGuide(g, fnt, 1, x, y, x + a, y, "L/3", chrxg, chryg)
                 PrintGuide(g, fnt, 1, x + a, y, x + a + a, y, "", chrxg, chryg)
             Case 3 ' CLW x3 分割
@@ -1295,9 +1295,9 @@ Module PrintModule
                 For i = 1 To h ' 分割数
                     a = a + b
                     If i < h Then
-                        PrintArrow1(g, fnt, x + a, y, "", chrxg, chryg)
+                        PrintShapeArrow(g, fnt, x + a, y, "", chrxg, chryg)
                     Else
-                        PrintArrow1(g, fnt, x + a, y, "P", chrxg, chryg)
+                        PrintShapeArrow(g, fnt, x + a, y, "P", chrxg, chryg)
                     End If
                 Next
                 s = "L/" & h + 1
@@ -1314,11 +1314,11 @@ Module PrintModule
             Case 4 ' 2 CL
                 a = 0.33 * W
                 c = 0.33 * W
-                PrintArrow1(g, fnt, x + a, y, "P1", chrxg, chryg)
+                PrintShapeArrow(g, fnt, x + a, y, "P1", chrxg, chryg)
                 PrintGuide(g, fnt, 1, x, y, x + a, y, "A", chrxg, chryg)
                 ' The second load and its guide B appear only when P2 is nonzero.
                 If System.Math.Abs(parf(4)) > 0.001 Then
-                    PrintArrow1(g, fnt, x + a + c, y, "P2", chrxg, chryg)
+                    PrintShapeArrow(g, fnt, x + a + c, y, "P2", chrxg, chryg)
                     PrintGuide(g, fnt, 1, x + a, y, x + a + c, y, "B", chrxg, chryg)
                 End If
             Case 5 ' CLW 等分布 A
@@ -1467,9 +1467,9 @@ Module PrintModule
         s_list = New String(2) {}
         For i = 0 To 2
             s_list(i) = ""
-            Select Case nLoad
+            Select Case nType
                 Case 1, 2, 3, 18
-                    s_list(0) = "P = " & parf(1).ToString("###0.0") ' nLoad 3 parf(3) は　等間隔の集中荷重の時の幅
+                    s_list(0) = "P = " & parf(1).ToString("###0.0") ' nType 3 parf(3) は　等間隔の集中荷重の時の幅
                 Case 4
                     s_list(0) = "A = " & parf(1).ToString("###0.00") ' ラフ
                     s_list(1) = "P1 = " & parf(3).ToString("###0.0")
@@ -1511,21 +1511,21 @@ Module PrintModule
         ' the first line when none is filled, and after the third when all three are.
         For i = 0 To 2
             If s_list(i) <> "" Then
-                Print_0(g, fnt, x, c, s_list(i), 0)
+                PrintText(g, fnt, x, c, s_list(i), 0)
                 c += 1.5 * chry
             Else
-                Print_0(g, fnt, x, c, s, 0)
+                PrintText(g, fnt, x, c, s, 0)
                 Exit For
             End If
-            If i = 2 Then Print_0(g, fnt, x, c, s, 0) ' 荷重タイプに関わりなく最後に荷重倍率
+            If i = 2 Then PrintText(g, fnt, x, c, s, 0) ' 荷重タイプに関わりなく最後に荷重倍率
         Next
     End Sub
     ''' <summary>
     ''' Draws a downward load arrow whose tip stops 2 units above the baseline y, 14 units long,
     ''' with its label at the upper right.
     ''' </summary>
-    Private Sub PrintArrow1(ByRef g As System.Drawing.Graphics, ByVal fnt As Font, ByVal x As Single, ByVal y As Single, ByVal s As String, ByVal chrxg As Single, ByVal chryg As Single)
-        Print_0(g, fnt, x + 4, y - 16 - chryg / 2, s, 0)
+    Private Sub PrintShapeArrow(ByRef g As System.Drawing.Graphics, ByVal fnt As Font, ByVal x As Single, ByVal y As Single, ByVal s As String, ByVal chrxg As Single, ByVal chryg As Single)
+        PrintText(g, fnt, x + 4, y - 16 - chryg / 2, s, 0)
         PrintLine(g, x, y - 2, x, y - 16, 0, 2)
         PrintLine(g, x, y - 2, x - 4, y - 5, 0, 2)
         PrintLine(g, x + 4, y - 5, x, y - 2, 0, 2)
@@ -1541,7 +1541,7 @@ Module PrintModule
             Case 1
                 ' A horizontal guide sits 8 units below the line, with 4-unit end ticks and the
                 ' label centered under it.
-                Print_0(g, f, (x1 + x2) / 2 - chrxg * h / 2, y1 + 12, s, 0)
+                PrintText(g, f, (x1 + x2) / 2 - chrxg * h / 2, y1 + 12, s, 0)
                 PrintLine(g, x1, y1 + 8, x2, y2 + 8, 0, 0)
                 PrintLine(g, x1, y1 + 8, x1, y1 + 4, 0, 0)
                 PrintLine(g, x2, y2 + 8, x2, y2 + 4, 0, 0)
@@ -1549,17 +1549,17 @@ Module PrintModule
                 xa = x1 - 16 - chrx * h
                 ' Keeps the left label from starting left of cur_x.
                 If xa < 0 Then xa = 0
-                Print_0(g, f, xa, (y1 + y2) / 2 - chryg / 2, s, 0)
+                PrintText(g, f, xa, (y1 + y2) / 2 - chryg / 2, s, 0)
                 PrintLine(g, x1 - 8, y1, x1 - 8, y2, 0, 0)
                 PrintLine(g, x1 - 8, y1, x1 - 4, y1, 0, 0)
                 PrintLine(g, x1 - 8, y2, x1 - 4, y2, 0, 0)
             Case 3
-                Print_0(g, f, x1 + 12, (y1 + y2) / 2 - chryg / 2, s, 0)
+                PrintText(g, f, x1 + 12, (y1 + y2) / 2 - chryg / 2, s, 0)
                 PrintLine(g, x1 + 8, y1, x1 + 8, y2, 0, 0)
                 PrintLine(g, x1 + 4, y1, x1 + 8, y1, 0, 0)
                 PrintLine(g, x1 + 4, y2, x1 + 8, y2, 0, 0)
             Case 4
-                Print_0(g, f, x2 + 4, y1 - 8, s, 0)
+                PrintText(g, f, x2 + 4, y1 - 8, s, 0)
                 PrintLine(g, x1, y1 - 8, x2, y2 - 8, 0, 0)
                 PrintLine(g, x1, y1 - 8, x1, y1 - 4, 0, 0)
                 PrintLine(g, x2, y2 - 8, x2, y2 - 4, 0, 0)
@@ -1569,6 +1569,6 @@ Module PrintModule
     ' 座標(x,y) は w の中央位置
     Private Sub PrintW(ByRef g As System.Drawing.Graphics, ByVal f As Font, ByVal x As Single, ByVal y As Single, ByVal s As String, ByVal chrxg As Single, ByVal chryg As Single)
         ' Centers s on (x, y).
-        Print_0(g, f, x - chrxg * s.Length / 2, y - chryg / 2, s, 0)
+        PrintText(g, f, x - chrxg * s.Length / 2, y - chryg / 2, s, 0)
     End Sub
 End Module

@@ -1,6 +1,6 @@
 Public Class frmAbout
 
-    Private Sub AboutDlg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmAbout_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim fv As FileVersionInfo = FileVersionInfo.GetVersionInfo(Application.ExecutablePath)
         Dim sVer As String = "Ver." & fv.FileMajorPart & "." & fv.FileMinorPart

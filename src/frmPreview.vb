@@ -13,7 +13,7 @@ Public Class frmPreview
     ''' <summary>
     ''' This is the number of pages shown side by side, 1 or 2, equal to cboStyle.SelectedIndex + 1.
     ''' </summary>
-    Dim data_num As Integer
+    Dim column_num As Integer
     ''' <summary>
     ''' nAct 0 refreshes page navigation. Any other value applies zoom_num and the zoom button
     ''' states.
@@ -78,7 +78,7 @@ Public Class frmPreview
             Me.Left = CInt(Screen.GetWorkingArea(Me).Width * 0.1)
 
             zoom_num = 2
-            data_num = 1
+            column_num = 1
         Else
             Me.Height = prev_height
             Me.Width = prev_width
@@ -86,15 +86,15 @@ Public Class frmPreview
             Me.Left = prev_left
 
             zoom_num = prev_zoom
-            data_num = prev_style
+            column_num = prev_style
         End If
 
         ' Setting SelectedIndex raises SelectedIndexChanged. Tag 0 makes the handler ignore it, so
-        ' data_num keeps the value just loaded, and the columns are set from it here.
+        ' column_num keeps the value just loaded, and the columns are set from it here.
         cboStyle.Tag = 0
-        PrintPreviewControl1.Columns = data_num
+        PrintPreviewControl1.Columns = column_num
 
-        If data_num = 1 Then
+        If column_num = 1 Then
             cboStyle.SelectedIndex = 0
         Else
             cboStyle.SelectedIndex = 1
@@ -135,14 +135,14 @@ Public Class frmPreview
             prev_top = Me.Top
             prev_left = Me.Left
             prev_zoom = zoom_num
-            prev_style = data_num
+            prev_style = column_num
         End If
     End Sub
 
     Private Sub cboStyle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboStyle.SelectedIndexChanged
         If cboStyle.Tag = 1 Then
-            data_num = cboStyle.SelectedIndex + 1
-            PrintPreviewControl1.Columns = data_num
+            column_num = cboStyle.SelectedIndex + 1
+            PrintPreviewControl1.Columns = column_num
         End If
     End Sub
 
