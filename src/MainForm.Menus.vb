@@ -394,7 +394,7 @@ Partial Public Class MainForm
         Me.PanelScroll.Dock = DockStyle.Fill
         Me.picCanvas.Left = CANVAS_GAP
         Me.picCanvas.Top = CANVAS_GAP
-        ' The canvas leaves a 4-pixel border on each side, hence the 8 subtracted.
+        ' The canvas leaves a CANVAS_GAP border on each side, hence twice it subtracted.
         Me.picCanvas.Width = Me.PanelScroll.Width - 2 * CANVAS_GAP
         Me.picCanvas.Height = Me.PanelScroll.Height - 2 * CANVAS_GAP
     End Sub
